@@ -1,0 +1,65 @@
+Partial Class F_Einstellungen
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents C_Abbrechen As System.Windows.Forms.Button
+    Friend WithEvents TabKostensatz As System.Windows.Forms.TabPage
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+
+    Friend WithEvents G_Kostensatz As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn8 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents C_Entfernen As System.Windows.Forms.Button
+    Friend WithEvents C_Neu As System.Windows.Forms.Button
+    Friend WithEvents TabAllgemein As System.Windows.Forms.TabPage
+    Friend WithEvents G_Modell1 As System.Windows.Forms.GroupBox
+    Friend WithEvents C_ChangeModell1 As System.Windows.Forms.Button
+    Friend WithEvents C_Hersteller1 As System.Windows.Forms.ComboBox
+    Friend WithEvents L_Hilfe As System.Windows.Forms.Label
+    Friend WithEvents C_Hilfe As System.Windows.Forms.Button
+    Friend WithEvents L_Modell1 As System.Windows.Forms.Label
+    Friend WithEvents C_Modell1 As System.Windows.Forms.ComboBox
+    Friend WithEvents L_Hersteller1 As System.Windows.Forms.Label
+    Friend WithEvents L_Waehrung As System.Windows.Forms.Label
+    Friend WithEvents C_Waehrung As System.Windows.Forms.ComboBox
+    Friend WithEvents TabAutoBackup As System.Windows.Forms.TabPage
+    Friend WithEvents C_AutoBackup As System.Windows.Forms.CheckBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents G_BackupFiles As System.Windows.Forms.GroupBox
+    Friend WithEvents L_BackupFiles As System.Windows.Forms.ListBox
+    Friend WithEvents C_GetBackups As System.Windows.Forms.Button
+    Friend WithEvents P_USBStick As System.Windows.Forms.PictureBox
+    Friend WithEvents L_USBStatus As System.Windows.Forms.Label
+    Friend WithEvents TabWebInterface As System.Windows.Forms.TabPage
+    Friend WithEvents C_Webpwd As System.Windows.Forms.CheckBox
+    Friend WithEvents T_WebPwdPassword As System.Windows.Forms.TextBox
+    Friend WithEvents L_WebPwdPassword As System.Windows.Forms.Label
+    Friend WithEvents T_WebPwdUser As System.Windows.Forms.TextBox
+    Friend WithEvents L_WebPwdUser As System.Windows.Forms.Label
+    Friend WithEvents C_SetWebPwd As System.Windows.Forms.Button
+    Friend WithEvents C_BackupDownload As System.Windows.Forms.Button
+    Friend WithEvents C_SaveDatei As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents C_Bearbeiten As System.Windows.Forms.Button
+    Friend WithEvents C_Activate_Zaehler3 As System.Windows.Forms.CheckBox
+    Friend WithEvents C_Activate_Zaehler2 As System.Windows.Forms.CheckBox
+    Friend WithEvents L_Zaehler3 As System.Windows.Forms.Label
+    Friend WithEvents C_Hersteller3 As System.Windows.Forms.ComboBox
+    Friend WithEvents C_Modell3 As System.Windows.Forms.ComboBox
+    Friend WithEvents L_Zaehler2 As System.Windows.Forms.Label
+    Friend WithEvents C_Hersteller2 As System.Windows.Forms.ComboBox
+    Friend WithEvents C_Modell2 As System.Windows.Forms.ComboBox
+    Friend WithEvents L_Zaehler1 As System.Windows.Forms.Label
+    Friend WithEvents T_MeterName3 As System.Windows.Forms.TextBox
+    Friend WithEvents T_MeterName2 As System.Windows.Forms.TextBox
+    Friend WithEvents T_MeterName1 As System.Windows.Forms.TextBox
+    Friend WithEvents L_MeterName As System.Windows.Forms.Label
+    Friend WithEvents G_Emviewer As System.Windows.Forms.GroupBox
+    Friend WithEvents L_Hinweis As System.Windows.Forms.Label
+    Friend WithEvents C_Schnittstelle1 As System.Windows.Forms.ComboBox
+    Friend WithEvents L_Schnittstelle As System.Windows.Forms.Label
+    Friend WithEvents C_Schnittstelle3 As System.Windows.Forms.ComboBox
+    Friend WithEvents C_Schnittstelle2 As System.Windows.Forms.ComboBox
+    Friend WithEvents L_MeterNumber As System.Windows.Forms.Label
+    Friend WithEvents T_MeterSerial3 As System.Windows.Forms.TextBox
+    Friend WithEvents T_MeterSerial2 As System.Windows.Forms.TextBox
+    Friend WithEvents T_MeterSerial1 As System.Windows.Forms.TextBox
+    Friend WithEvents N_Messwandlerfaktor3 As System.Windows.Forms.NumericUpDown
+End Class

@@ -1,0 +1,57 @@
+Partial Class F_Einstellungen
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents N_Messwandlerfaktor2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents N_Messwandlerfaktor1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents C_Hilfe2 As System.Windows.Forms.Button
+    Friend WithEvents L_Messwandlerfaktor3 As System.Windows.Forms.Label
+    Friend WithEvents L_Messwandlerfaktor2 As System.Windows.Forms.Label
+    Friend WithEvents L_Messwandlerfaktor1 As System.Windows.Forms.Label
+    Friend WithEvents TabDatenerfassung As System.Windows.Forms.TabPage
+    Friend WithEvents F_Datenerfassung As System.Windows.Forms.GroupBox
+    Friend WithEvents C_Hilfe3 As System.Windows.Forms.Button
+    Friend WithEvents L_Datenerfassung4 As System.Windows.Forms.Label
+    Friend WithEvents L_Datenerfassung3 As System.Windows.Forms.Label
+    Friend WithEvents L_Datenerfassung1 As System.Windows.Forms.Label
+    Friend WithEvents N_UnterbrechungMinuten As System.Windows.Forms.NumericUpDown
+    Friend WithEvents C_Unterbrechung As System.Windows.Forms.CheckBox
+    Friend WithEvents L_Datenerfassung2 As System.Windows.Forms.Label
+    Friend WithEvents D_UnterbrechungUhrzeit As System.Windows.Forms.DateTimePicker
+    Friend WithEvents GroupBox_Kostensatzfilter As System.Windows.Forms.GroupBox
+    Friend WithEvents L_MeterKostensatz As System.Windows.Forms.Label
+    Friend WithEvents C_MeterKostensatz As System.Windows.Forms.ComboBox
+    Friend WithEvents L_MesswertKostensatz As System.Windows.Forms.Label
+    Friend WithEvents C_MesswertKostensatz As System.Windows.Forms.ComboBox
+    Friend WithEvents L_JahrKostensatz As System.Windows.Forms.Label
+    Friend WithEvents C_JahrKostensatz As System.Windows.Forms.ComboBox
+    Friend WithEvents TabPushService As System.Windows.Forms.TabPage
+    Friend WithEvents F_PushService As System.Windows.Forms.GroupBox
+    Friend WithEvents L_Push2 As System.Windows.Forms.Label
+    Friend WithEvents L_Push4 As System.Windows.Forms.Label
+    Friend WithEvents C_Pushbericht As System.Windows.Forms.CheckBox
+    Friend WithEvents T_PushEmailTo As System.Windows.Forms.TextBox
+    Friend WithEvents TabWlanSteckdosen As System.Windows.Forms.TabPage
+    Friend WithEvents C_RegelBearbeiten As System.Windows.Forms.Button
+    Friend WithEvents C_RegelEntfernen As System.Windows.Forms.Button
+    Friend WithEvents C_RegelNeu As System.Windows.Forms.Button
+    Friend WithEvents C_SteckdoseBearbeiten As System.Windows.Forms.Button
+    Friend WithEvents C_SteckdoseEntfernen As System.Windows.Forms.Button
+    Friend WithEvents C_SteckdoseNeu As System.Windows.Forms.Button
+    Friend WithEvents G_Regeln As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents G_Steckdosen As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents C_FailReboot As System.Windows.Forms.CheckBox
+    Friend WithEvents C_DailyReboot As System.Windows.Forms.CheckBox
+    Friend WithEvents C_Hilfe5 As System.Windows.Forms.Button
+    Friend WithEvents C_Hilfe4 As System.Windows.Forms.Button
+    Friend WithEvents C_FailRebootWLAN As System.Windows.Forms.CheckBox
+    Friend WithEvents C_CheckAndFixWlan As System.Windows.Forms.CheckBox
+    Friend WithEvents C_AutoUpdate As System.Windows.Forms.CheckBox
+    Friend WithEvents C_MaximizeWindow As System.Windows.Forms.CheckBox
+    Friend WithEvents C_Testmail As System.Windows.Forms.Button
+    Friend WithEvents L_Pushinfo As System.Windows.Forms.Label
+    Friend WithEvents D_Push_Resend As System.Windows.Forms.DateTimePicker
+    Friend WithEvents C_ResendPush As System.Windows.Forms.Button
+    Friend WithEvents C_Hilfe6 As System.Windows.Forms.Button
+End Class
