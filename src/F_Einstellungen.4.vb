@@ -92,7 +92,7 @@ Partial Public Class F_Einstellungen
             ' same file to the same remote path over SSH.
             Try
                 ftpUpload.Connect()
-                ftpUpload.UploadFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\Emviewer\.htpasswd", "/home/pi/welvalor/www/pages/config/.htpasswd", CType(-1, FtpExists), False, FtpVerify.None)
+                ftpUpload.UploadFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\Emviewer\.htpasswd", "/home/pi/welvalor/www/pages/config/.htpasswd", CType(-1, FtpRemoteExists), False, FtpVerify.None)
                 ftpUpload.Disconnect()
 
             Catch ex As Exception

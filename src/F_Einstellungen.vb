@@ -261,7 +261,7 @@ Partial Public Class F_Einstellungen
             Sql = Sql & " AND Messwert = @Messwert"
             ' Only the first five characters of the selected measured value are compared, for
             ' example "ABCDEFG" is matched as "ABCDE".
-            befehl.Parameters.AddWithValue("@Messwert", Left(C_MesswertKostensatz.Text, 5))
+            befehl.Parameters.AddWithValue("@Messwert", Microsoft.VisualBasic.Left(C_MesswertKostensatz.Text, 5))
         End If
         If C_MeterKostensatz.Text <> "" Then
             ' The list position is used as the device number, so item n in the meter list must

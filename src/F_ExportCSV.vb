@@ -75,7 +75,7 @@ Public Class F_ExportCSV
         If Days = 0 Then
             ' A span of 24 h or less can still cross midnight, such as 23:00 to 01:00 (2 h). It
             ' then covers two dates, so Days becomes 1 and the two-date query is used.
-            If Year(Datetime_From) <> Year(Datetime_to) Or Month(Datetime_From) <> Month(Datetime_to) Or Day(Datetime_From) <> Day(Datetime_to) Then
+            If Year(Datetime_From) <> Year(Datetime_to) Or Month(Datetime_From) <> Month(Datetime_to) Or Microsoft.VisualBasic.Day(Datetime_From) <> Microsoft.VisualBasic.Day(Datetime_to) Then
                 Days = 1
             End If
 

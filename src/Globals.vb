@@ -1,6 +1,5 @@
 Imports MySql.Data.MySqlClient
 Imports Renci.SshNet
-Imports System.Windows.Forms.Form
 Imports System.Windows.Forms
 
 

@@ -241,477 +241,477 @@ Partial Module Updates
                     ' Overwrite replaces an existing remote file. False means the remote folder is
                     ' not created on demand, so each file depends on the folder loop above having
                     ' made its directory. None skips any check of the file after transfer.
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\favicon.ico", "/home/pi/welvalor/www/favicon.ico", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\favicon.ico", "/home/pi/welvalor/www/favicon.ico", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 2 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\index.html", "/home/pi/welvalor/www/index.html", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\index.html", "/home/pi/welvalor/www/index.html", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 3 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\dist\css\welvalor.css", "/home/pi/welvalor/www/dist/css/welvalor.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\dist\css\welvalor.css", "/home/pi/welvalor/www/dist/css/welvalor.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 4 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\dist\css\welvalor.min.css", "/home/pi/welvalor/www/dist/css/welvalor.min.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\dist\css\welvalor.min.css", "/home/pi/welvalor/www/dist/css/welvalor.min.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 5 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\dist\js\welvalor.js", "/home/pi/welvalor/www/dist/js/welvalor.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\dist\js\welvalor.js", "/home/pi/welvalor/www/dist/js/welvalor.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 6 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\dist\js\welvalor.min.js", "/home/pi/welvalor/www/dist/js/welvalor.min.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\dist\js\welvalor.min.js", "/home/pi/welvalor/www/dist/js/welvalor.min.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 7 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\js\welvalor.js", "/home/pi/welvalor/www/js/welvalor.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\js\welvalor.js", "/home/pi/welvalor/www/js/welvalor.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 8 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\less\welvalor.less", "/home/pi/welvalor/www/less/welvalor.less", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\less\welvalor.less", "/home/pi/welvalor/www/less/welvalor.less", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 9 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\less\mixins.less", "/home/pi/welvalor/www/less/mixins.less", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\less\mixins.less", "/home/pi/welvalor/www/less/mixins.less", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 10 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\less\variables.less", "/home/pi/welvalor/www/less/variables.less", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\less\variables.less", "/home/pi/welvalor/www/less/variables.less", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 11 Then
                     ' The pages folder gets its own favicon.ico and index.html beside the copies
                     ' in the web root uploaded at steps 1 and 2.
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\pages\favicon.ico", "/home/pi/welvalor/www/pages/favicon.ico", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\pages\favicon.ico", "/home/pi/welvalor/www/pages/favicon.ico", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 12 Then
                     ' The new file is lower-case getinformation.php inside pages. The file deleted
                     ' above was getInformation.php in the web root.
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\pages\getinformation.php", "/home/pi/welvalor/www/pages/getinformation.php", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\pages\getinformation.php", "/home/pi/welvalor/www/pages/getinformation.php", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 13 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\pages\index.html", "/home/pi/welvalor/www/pages/index.html", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\pages\index.html", "/home/pi/welvalor/www/pages/index.html", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 14 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\pages\tag.html", "/home/pi/welvalor/www/pages/tag.html", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\pages\tag.html", "/home/pi/welvalor/www/pages/tag.html", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 15 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\pages\jahr.html", "/home/pi/welvalor/www/pages/jahr.html", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\pages\jahr.html", "/home/pi/welvalor/www/pages/jahr.html", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 16 Then
                     ' .htaccess starts with a dot. It must be present in the extracted package,
                     ' because a missing local file fails only this step.
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\pages\config\.htaccess", "/home/pi/welvalor/www/pages/config/.htaccess", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\pages\config\.htaccess", "/home/pi/welvalor/www/pages/config/.htaccess", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 17 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\pages\config\config.inc.php", "/home/pi/welvalor/www/pages/config/config.inc.php", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\pages\config\config.inc.php", "/home/pi/welvalor/www/pages/config/config.inc.php", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 18 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\pages\images\welvalor.png", "/home/pi/welvalor/www/pages/images/welvalor.png", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\pages\images\welvalor.png", "/home/pi/welvalor/www/pages/images/welvalor.png", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 19 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\pages\images\welvalor2.png", "/home/pi/welvalor/www/pages/images/welvalor2.png", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\pages\images\welvalor2.png", "/home/pi/welvalor/www/pages/images/welvalor2.png", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 20 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\pages\images\we.png", "/home/pi/welvalor/www/pages/images/we.png", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\pages\images\we.png", "/home/pi/welvalor/www/pages/images/we.png", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 21 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\bootstrap\css\bootstrap.css", "/home/pi/welvalor/www/vendor/bootstrap/css/bootstrap.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\bootstrap\css\bootstrap.css", "/home/pi/welvalor/www/vendor/bootstrap/css/bootstrap.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 22 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\bootstrap\css\bootstrap.min.css", "/home/pi/welvalor/www/vendor/bootstrap/css/bootstrap.min.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\bootstrap\css\bootstrap.min.css", "/home/pi/welvalor/www/vendor/bootstrap/css/bootstrap.min.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 23 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\bootstrap\fonts\glyphicons-halflings-regular.eot", "/home/pi/welvalor/www/vendor/bootstrap/fonts/glyphicons-halflings-regular.eot", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\bootstrap\fonts\glyphicons-halflings-regular.eot", "/home/pi/welvalor/www/vendor/bootstrap/fonts/glyphicons-halflings-regular.eot", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 24 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\bootstrap\fonts\glyphicons-halflings-regular.svg", "/home/pi/welvalor/www/vendor/bootstrap/fonts/glyphicons-halflings-regular.svg", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\bootstrap\fonts\glyphicons-halflings-regular.svg", "/home/pi/welvalor/www/vendor/bootstrap/fonts/glyphicons-halflings-regular.svg", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 25 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\bootstrap\fonts\glyphicons-halflings-regular.ttf", "/home/pi/welvalor/www/vendor/bootstrap/fonts/glyphicons-halflings-regular.ttf", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\bootstrap\fonts\glyphicons-halflings-regular.ttf", "/home/pi/welvalor/www/vendor/bootstrap/fonts/glyphicons-halflings-regular.ttf", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 26 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\bootstrap\fonts\glyphicons-halflings-regular.woff", "/home/pi/welvalor/www/vendor/bootstrap/fonts/glyphicons-halflings-regular.woff", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\bootstrap\fonts\glyphicons-halflings-regular.woff", "/home/pi/welvalor/www/vendor/bootstrap/fonts/glyphicons-halflings-regular.woff", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 27 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\bootstrap\fonts\glyphicons-halflings-regular.woff2", "/home/pi/welvalor/www/vendor/bootstrap/fonts/glyphicons-halflings-regular.woff2", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\bootstrap\fonts\glyphicons-halflings-regular.woff2", "/home/pi/welvalor/www/vendor/bootstrap/fonts/glyphicons-halflings-regular.woff2", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 28 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\bootstrap\js\bootstrap.js", "/home/pi/welvalor/www/vendor/bootstrap/js/bootstrap.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\bootstrap\js\bootstrap.js", "/home/pi/welvalor/www/vendor/bootstrap/js/bootstrap.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 29 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\bootstrap\js\bootstrap.min.js", "/home/pi/welvalor/www/vendor/bootstrap/js/bootstrap.min.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\bootstrap\js\bootstrap.min.js", "/home/pi/welvalor/www/vendor/bootstrap/js/bootstrap.min.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 30 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\bootstrap-social\bootstrap-social.css", "/home/pi/welvalor/www/vendor/bootstrap-social/bootstrap-social.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\bootstrap-social\bootstrap-social.css", "/home/pi/welvalor/www/vendor/bootstrap-social/bootstrap-social.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 31 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\bootstrap-social\bootstrap-social.less", "/home/pi/welvalor/www/vendor/bootstrap-social/bootstrap-social.less", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\bootstrap-social\bootstrap-social.less", "/home/pi/welvalor/www/vendor/bootstrap-social/bootstrap-social.less", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 32 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\bootstrap-social\bootstrap-social.scss", "/home/pi/welvalor/www/vendor/bootstrap-social/bootstrap-social.scss", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\bootstrap-social\bootstrap-social.scss", "/home/pi/welvalor/www/vendor/bootstrap-social/bootstrap-social.scss", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 33 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.bootstrap.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.bootstrap.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.bootstrap.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.bootstrap.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 34 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.bootstrap.min.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.bootstrap.min.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.bootstrap.min.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.bootstrap.min.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 35 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.bootstrap4.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.bootstrap4.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.bootstrap4.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.bootstrap4.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 36 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.bootstrap4.min.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.bootstrap4.min.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.bootstrap4.min.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.bootstrap4.min.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 37 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.foundation.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.foundation.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.foundation.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.foundation.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 38 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.foundation.min.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.foundation.min.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.foundation.min.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.foundation.min.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 39 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.jqueryui.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.jqueryui.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.jqueryui.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.jqueryui.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 40 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.jqueryui.min.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.jqueryui.min.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.jqueryui.min.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.jqueryui.min.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 41 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.material.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.material.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.material.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.material.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 42 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.material.min.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.material.min.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.material.min.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.material.min.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 43 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.semanticui.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.semanticui.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.semanticui.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.semanticui.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 44 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.semanticui.min.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.semanticui.min.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.semanticui.min.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.semanticui.min.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 45 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.uikit.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.uikit.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.uikit.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.uikit.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 46 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.uikit.min.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.uikit.min.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\dataTables.uikit.min.css", "/home/pi/welvalor/www/vendor/datatables/css/dataTables.uikit.min.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 47 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\jquery.dataTables.css", "/home/pi/welvalor/www/vendor/datatables/css/jquery.dataTables.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\jquery.dataTables.css", "/home/pi/welvalor/www/vendor/datatables/css/jquery.dataTables.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 48 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\jquery.dataTables.min.css", "/home/pi/welvalor/www/vendor/datatables/css/jquery.dataTables.min.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\jquery.dataTables.min.css", "/home/pi/welvalor/www/vendor/datatables/css/jquery.dataTables.min.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 49 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\jquery.dataTables_themeroller.css", "/home/pi/welvalor/www/vendor/datatables/css/jquery.dataTables_themeroller.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\css\jquery.dataTables_themeroller.css", "/home/pi/welvalor/www/vendor/datatables/css/jquery.dataTables_themeroller.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 50 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\images\favicon.ico", "/home/pi/welvalor/www/vendor/datatables/images/favicon.ico", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\images\favicon.ico", "/home/pi/welvalor/www/vendor/datatables/images/favicon.ico", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 51 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\images\sort_asc.png", "/home/pi/welvalor/www/vendor/datatables/images/sort_asc.png", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\images\sort_asc.png", "/home/pi/welvalor/www/vendor/datatables/images/sort_asc.png", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 52 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\images\sort_asc_disabled.png", "/home/pi/welvalor/www/vendor/datatables/images/sort_asc_disabled.png", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\images\sort_asc_disabled.png", "/home/pi/welvalor/www/vendor/datatables/images/sort_asc_disabled.png", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 53 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\images\sort_both.png", "/home/pi/welvalor/www/vendor/datatables/images/sort_both.png", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\images\sort_both.png", "/home/pi/welvalor/www/vendor/datatables/images/sort_both.png", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 54 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\images\sort_desc.png", "/home/pi/welvalor/www/vendor/datatables/images/sort_desc.png", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\images\sort_desc.png", "/home/pi/welvalor/www/vendor/datatables/images/sort_desc.png", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 55 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\images\sort_desc_disabled.png", "/home/pi/welvalor/www/vendor/datatables/images/sort_desc_disabled.png", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\images\sort_desc_disabled.png", "/home/pi/welvalor/www/vendor/datatables/images/sort_desc_disabled.png", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 56 Then
                     ' This file name contains a space. Local and remote names are passed as they
                     ' are, with no quoting.
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\images\Sorting icons.psd", "/home/pi/welvalor/www/vendor/datatables/images/Sorting icons.psd", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\images\Sorting icons.psd", "/home/pi/welvalor/www/vendor/datatables/images/Sorting icons.psd", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 57 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.bootstrap.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.bootstrap.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.bootstrap.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.bootstrap.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 58 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.bootstrap.min.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.bootstrap.min.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.bootstrap.min.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.bootstrap.min.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 59 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.bootstrap4.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.bootstrap4.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.bootstrap4.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.bootstrap4.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 60 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.bootstrap4.min.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.bootstrap4.min.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.bootstrap4.min.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.bootstrap4.min.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 61 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.foundation.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.foundation.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.foundation.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.foundation.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 62 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.foundation.min.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.foundation.min.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.foundation.min.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.foundation.min.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 63 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.jqueryui.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.jqueryui.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.jqueryui.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.jqueryui.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 64 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.jqueryui.min.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.jqueryui.min.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.jqueryui.min.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.jqueryui.min.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 65 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.material.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.material.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.material.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.material.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 66 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.material.min.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.material.min.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.material.min.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.material.min.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 67 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.semanticui.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.semanticui.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.semanticui.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.semanticui.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 68 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.semanticui.min.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.semanticui.min.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.semanticui.min.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.semanticui.min.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 69 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.uikit.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.uikit.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.uikit.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.uikit.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 70 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.uikit.min.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.uikit.min.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\dataTables.uikit.min.js", "/home/pi/welvalor/www/vendor/datatables/js/dataTables.uikit.min.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 71 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\jquery.dataTables.js", "/home/pi/welvalor/www/vendor/datatables/js/jquery.dataTables.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\jquery.dataTables.js", "/home/pi/welvalor/www/vendor/datatables/js/jquery.dataTables.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 72 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\jquery.dataTables.min.js", "/home/pi/welvalor/www/vendor/datatables/js/jquery.dataTables.min.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\jquery.dataTables.min.js", "/home/pi/welvalor/www/vendor/datatables/js/jquery.dataTables.min.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 73 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\jquery.js", "/home/pi/welvalor/www/vendor/datatables/js/jquery.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables\js\jquery.js", "/home/pi/welvalor/www/vendor/datatables/js/jquery.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 74 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables-plugins\dataTables.bootstrap.css", "/home/pi/welvalor/www/vendor/datatables-plugins/dataTables.bootstrap.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables-plugins\dataTables.bootstrap.css", "/home/pi/welvalor/www/vendor/datatables-plugins/dataTables.bootstrap.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 75 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables-plugins\dataTables.bootstrap.js", "/home/pi/welvalor/www/vendor/datatables-plugins/dataTables.bootstrap.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables-plugins\dataTables.bootstrap.js", "/home/pi/welvalor/www/vendor/datatables-plugins/dataTables.bootstrap.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 76 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables-plugins\dataTables.bootstrap.min.js", "/home/pi/welvalor/www/vendor/datatables-plugins/dataTables.bootstrap.min.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables-plugins\dataTables.bootstrap.min.js", "/home/pi/welvalor/www/vendor/datatables-plugins/dataTables.bootstrap.min.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 77 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables-plugins\index.html", "/home/pi/welvalor/www/vendor/datatables-plugins/index.html", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables-plugins\index.html", "/home/pi/welvalor/www/vendor/datatables-plugins/index.html", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 78 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables-responsive\dataTables.responsive.css", "/home/pi/welvalor/www/vendor/datatables-responsive/dataTables.responsive.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables-responsive\dataTables.responsive.css", "/home/pi/welvalor/www/vendor/datatables-responsive/dataTables.responsive.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 79 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables-responsive\dataTables.responsive.js", "/home/pi/welvalor/www/vendor/datatables-responsive/dataTables.responsive.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables-responsive\dataTables.responsive.js", "/home/pi/welvalor/www/vendor/datatables-responsive/dataTables.responsive.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 80 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables-responsive\dataTables.responsive.scss", "/home/pi/welvalor/www/vendor/datatables-responsive/dataTables.responsive.scss", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\datatables-responsive\dataTables.responsive.scss", "/home/pi/welvalor/www/vendor/datatables-responsive/dataTables.responsive.scss", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 81 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\excanvas.js", "/home/pi/welvalor/www/vendor/flot/excanvas.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\excanvas.js", "/home/pi/welvalor/www/vendor/flot/excanvas.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 82 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\excanvas.min.js", "/home/pi/welvalor/www/vendor/flot/excanvas.min.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\excanvas.min.js", "/home/pi/welvalor/www/vendor/flot/excanvas.min.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 83 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.colorhelpers.js", "/home/pi/welvalor/www/vendor/flot/jquery.colorhelpers.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.colorhelpers.js", "/home/pi/welvalor/www/vendor/flot/jquery.colorhelpers.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 84 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.axislabels.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.axislabels.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.axislabels.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.axislabels.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 85 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.canvas.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.canvas.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.canvas.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.canvas.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 86 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.categories.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.categories.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.categories.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.categories.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 87 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.crosshair.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.crosshair.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.crosshair.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.crosshair.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 88 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.errorbars.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.errorbars.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.errorbars.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.errorbars.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 89 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.fillbetween.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.fillbetween.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.fillbetween.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.fillbetween.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 90 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.image.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.image.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.image.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.image.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 91 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 92 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.navigate.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.navigate.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.navigate.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.navigate.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 93 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.pie.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.pie.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.pie.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.pie.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 94 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.resize.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.resize.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.resize.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.resize.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 95 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.selection.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.selection.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.selection.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.selection.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 96 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.stack.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.stack.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.stack.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.stack.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 97 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.symbol.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.symbol.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.symbol.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.symbol.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 98 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.threshold.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.threshold.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.threshold.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.threshold.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 99 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.time.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.time.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.flot.time.js", "/home/pi/welvalor/www/vendor/flot/jquery.flot.time.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 100 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.js", "/home/pi/welvalor/www/vendor/flot/jquery.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot\jquery.js", "/home/pi/welvalor/www/vendor/flot/jquery.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 101 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot-tooltip\jquery.flot.tooltip.js", "/home/pi/welvalor/www/vendor/flot-tooltip/jquery.flot.tooltip.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot-tooltip\jquery.flot.tooltip.js", "/home/pi/welvalor/www/vendor/flot-tooltip/jquery.flot.tooltip.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 102 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot-tooltip\jquery.flot.tooltip.min.js", "/home/pi/welvalor/www/vendor/flot-tooltip/jquery.flot.tooltip.min.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot-tooltip\jquery.flot.tooltip.min.js", "/home/pi/welvalor/www/vendor/flot-tooltip/jquery.flot.tooltip.min.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 103 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot-tooltip\jquery.flot.tooltip.source.js", "/home/pi/welvalor/www/vendor/flot-tooltip/jquery.flot.tooltip.source.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\flot-tooltip\jquery.flot.tooltip.source.js", "/home/pi/welvalor/www/vendor/flot-tooltip/jquery.flot.tooltip.source.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 104 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\css\font-awesome.css", "/home/pi/welvalor/www/vendor/font-awesome/css/font-awesome.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\css\font-awesome.css", "/home/pi/welvalor/www/vendor/font-awesome/css/font-awesome.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 105 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\css\font-awesome.css.map", "/home/pi/welvalor/www/vendor/font-awesome/css/font-awesome.css.map", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\css\font-awesome.css.map", "/home/pi/welvalor/www/vendor/font-awesome/css/font-awesome.css.map", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 106 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\css\font-awesome.min.css", "/home/pi/welvalor/www/vendor/font-awesome/css/font-awesome.min.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\css\font-awesome.min.css", "/home/pi/welvalor/www/vendor/font-awesome/css/font-awesome.min.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 107 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\fonts\FontAwesome.otf", "/home/pi/welvalor/www/vendor/font-awesome/fonts/FontAwesome.otf", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\fonts\FontAwesome.otf", "/home/pi/welvalor/www/vendor/font-awesome/fonts/FontAwesome.otf", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 108 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\fonts\fontawesome-webfont.eot", "/home/pi/welvalor/www/vendor/font-awesome/fonts/fontawesome-webfont.eot", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\fonts\fontawesome-webfont.eot", "/home/pi/welvalor/www/vendor/font-awesome/fonts/fontawesome-webfont.eot", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 109 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\fonts\fontawesome-webfont.svg", "/home/pi/welvalor/www/vendor/font-awesome/fonts/fontawesome-webfont.svg", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\fonts\fontawesome-webfont.svg", "/home/pi/welvalor/www/vendor/font-awesome/fonts/fontawesome-webfont.svg", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 110 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\fonts\fontawesome-webfont.ttf", "/home/pi/welvalor/www/vendor/font-awesome/fonts/fontawesome-webfont.ttf", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\fonts\fontawesome-webfont.ttf", "/home/pi/welvalor/www/vendor/font-awesome/fonts/fontawesome-webfont.ttf", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 111 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\fonts\fontawesome-webfont.woff", "/home/pi/welvalor/www/vendor/font-awesome/fonts/fontawesome-webfont.woff", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\fonts\fontawesome-webfont.woff", "/home/pi/welvalor/www/vendor/font-awesome/fonts/fontawesome-webfont.woff", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 112 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\fonts\fontawesome-webfont.woff2", "/home/pi/welvalor/www/vendor/font-awesome/fonts/fontawesome-webfont.woff2", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\fonts\fontawesome-webfont.woff2", "/home/pi/welvalor/www/vendor/font-awesome/fonts/fontawesome-webfont.woff2", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 113 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\animated.less", "/home/pi/welvalor/www/vendor/font-awesome/less/animated.less", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\animated.less", "/home/pi/welvalor/www/vendor/font-awesome/less/animated.less", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 114 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\bordered-pulled.less", "/home/pi/welvalor/www/vendor/font-awesome/less/bordered-pulled.less", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\bordered-pulled.less", "/home/pi/welvalor/www/vendor/font-awesome/less/bordered-pulled.less", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 115 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\core.less", "/home/pi/welvalor/www/vendor/font-awesome/less/core.less", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\core.less", "/home/pi/welvalor/www/vendor/font-awesome/less/core.less", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 116 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\extras.less", "/home/pi/welvalor/www/vendor/font-awesome/less/extras.less", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\extras.less", "/home/pi/welvalor/www/vendor/font-awesome/less/extras.less", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 117 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\fixed-width.less", "/home/pi/welvalor/www/vendor/font-awesome/less/fixed-width.less", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\fixed-width.less", "/home/pi/welvalor/www/vendor/font-awesome/less/fixed-width.less", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 118 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\font-awesome.less", "/home/pi/welvalor/www/vendor/font-awesome/less/font-awesome.less", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\font-awesome.less", "/home/pi/welvalor/www/vendor/font-awesome/less/font-awesome.less", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 119 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\icons.less", "/home/pi/welvalor/www/vendor/font-awesome/less/icons.less", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\icons.less", "/home/pi/welvalor/www/vendor/font-awesome/less/icons.less", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 120 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\larger.less", "/home/pi/welvalor/www/vendor/font-awesome/less/larger.less", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\larger.less", "/home/pi/welvalor/www/vendor/font-awesome/less/larger.less", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 121 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\list.less", "/home/pi/welvalor/www/vendor/font-awesome/less/list.less", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\list.less", "/home/pi/welvalor/www/vendor/font-awesome/less/list.less", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 122 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\mixins.less", "/home/pi/welvalor/www/vendor/font-awesome/less/mixins.less", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\mixins.less", "/home/pi/welvalor/www/vendor/font-awesome/less/mixins.less", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 123 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\path.less", "/home/pi/welvalor/www/vendor/font-awesome/less/path.less", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\path.less", "/home/pi/welvalor/www/vendor/font-awesome/less/path.less", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 124 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\rotated-flipped.less", "/home/pi/welvalor/www/vendor/font-awesome/less/rotated-flipped.less", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\rotated-flipped.less", "/home/pi/welvalor/www/vendor/font-awesome/less/rotated-flipped.less", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 125 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\screen-reader.less", "/home/pi/welvalor/www/vendor/font-awesome/less/screen-reader.less", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\screen-reader.less", "/home/pi/welvalor/www/vendor/font-awesome/less/screen-reader.less", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 126 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\spinning.less", "/home/pi/welvalor/www/vendor/font-awesome/less/spinning.less", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\spinning.less", "/home/pi/welvalor/www/vendor/font-awesome/less/spinning.less", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 127 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\stacked.less", "/home/pi/welvalor/www/vendor/font-awesome/less/stacked.less", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\stacked.less", "/home/pi/welvalor/www/vendor/font-awesome/less/stacked.less", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 128 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\variables.less", "/home/pi/welvalor/www/vendor/font-awesome/less/variables.less", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\less\variables.less", "/home/pi/welvalor/www/vendor/font-awesome/less/variables.less", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 129 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_animated.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_animated.scss", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_animated.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_animated.scss", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 130 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_bordered-pulled.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_bordered-pulled.scss", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_bordered-pulled.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_bordered-pulled.scss", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 131 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_core.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_core.scss", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_core.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_core.scss", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 132 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_extras.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_extras.scss", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_extras.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_extras.scss", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 133 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_fixed-width.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_fixed-width.scss", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_fixed-width.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_fixed-width.scss", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 134 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_icons.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_icons.scss", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_icons.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_icons.scss", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 135 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_larger.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_larger.scss", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_larger.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_larger.scss", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 136 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_list.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_list.scss", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_list.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_list.scss", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 137 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_mixins.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_mixins.scss", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_mixins.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_mixins.scss", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 138 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_path.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_path.scss", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_path.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_path.scss", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 139 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_rotated-flipped.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_rotated-flipped.scss", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_rotated-flipped.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_rotated-flipped.scss", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 140 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_screen-reader.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_screen-reader.scss", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_screen-reader.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_screen-reader.scss", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 141 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_spinning.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_spinning.scss", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_spinning.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_spinning.scss", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 142 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_stacked.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_stacked.scss", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_stacked.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_stacked.scss", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 143 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_variables.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_variables.scss", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\_variables.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/_variables.scss", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 144 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\font-awesome.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/font-awesome.scss", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\font-awesome\scss\font-awesome.scss", "/home/pi/welvalor/www/vendor/font-awesome/scss/font-awesome.scss", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 145 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\jquery\jquery.js", "/home/pi/welvalor/www/vendor/jquery/jquery.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\jquery\jquery.js", "/home/pi/welvalor/www/vendor/jquery/jquery.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 146 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\jquery\jquery.min.js", "/home/pi/welvalor/www/vendor/jquery/jquery.min.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\jquery\jquery.min.js", "/home/pi/welvalor/www/vendor/jquery/jquery.min.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 147 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\metisMenu\metisMenu.css", "/home/pi/welvalor/www/vendor/metisMenu/metisMenu.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\metisMenu\metisMenu.css", "/home/pi/welvalor/www/vendor/metisMenu/metisMenu.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 148 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\metisMenu\metisMenu.js", "/home/pi/welvalor/www/vendor/metisMenu/metisMenu.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\metisMenu\metisMenu.js", "/home/pi/welvalor/www/vendor/metisMenu/metisMenu.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 149 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\metisMenu\metisMenu.min.css", "/home/pi/welvalor/www/vendor/metisMenu/metisMenu.min.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\metisMenu\metisMenu.min.css", "/home/pi/welvalor/www/vendor/metisMenu/metisMenu.min.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 150 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\metisMenu\metisMenu.min.js", "/home/pi/welvalor/www/vendor/metisMenu/metisMenu.min.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\metisMenu\metisMenu.min.js", "/home/pi/welvalor/www/vendor/metisMenu/metisMenu.min.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 151 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\morrisjs\morris.css", "/home/pi/welvalor/www/vendor/morrisjs/morris.css", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\morrisjs\morris.css", "/home/pi/welvalor/www/vendor/morrisjs/morris.css", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 152 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\morrisjs\morris.js", "/home/pi/welvalor/www/vendor/morrisjs/morris.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\morrisjs\morris.js", "/home/pi/welvalor/www/vendor/morrisjs/morris.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 153 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\morrisjs\morris.min.js", "/home/pi/welvalor/www/vendor/morrisjs/morris.min.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\morrisjs\morris.min.js", "/home/pi/welvalor/www/vendor/morrisjs/morris.min.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 154 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\raphael\raphael.js", "/home/pi/welvalor/www/vendor/raphael/raphael.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\raphael\raphael.js", "/home/pi/welvalor/www/vendor/raphael/raphael.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 155 Then
-                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\raphael\raphael.min.js", "/home/pi/welvalor/www/vendor/raphael/raphael.min.js", FtpExists.Overwrite, False, FtpVerify.None)
+                    ftpconnection.UploadFile(Application.StartupPath & "\Update\www\vendor\raphael\raphael.min.js", "/home/pi/welvalor/www/vendor/raphael/raphael.min.js", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 ' As in the folder loop, the count painted on screen trails the one just set by
                 ' one step.
