@@ -10,7 +10,7 @@ Module Initialisierung
 
             ' All sixteen connections share this string, one per job. With pooling off, every
             ' Close ends the server session and every Open starts a new one.
-            Dim param As String = "server=" + Globals.Server + ";user id=root; password=<password>; database=weidmann; pooling=false"
+            Dim param As String = "server=" + Globals.Server + ";user id=root; password=<password>; database=torvanor; pooling=false"
 
             cn = New MySql.Data.MySqlClient.MySqlConnection(param)
             cn.Open()
