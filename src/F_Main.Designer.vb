@@ -107,6 +107,8 @@ Partial Class F_Main
         Me.C_Jahr_TA = New System.Windows.Forms.ComboBox()
         Me.L_Monat_TA = New System.Windows.Forms.Label()
         Me.C_Monat_TA = New System.Windows.Forms.ComboBox()
+        Me.L_Tag_TA = New System.Windows.Forms.Label()
+        Me.C_Tag_TA = New System.Windows.Forms.ComboBox()
         Me.C_ChartEinstellungen_TA = New System.Windows.Forms.Button()
         Me.C_ChartEinstellungen_TA2 = New System.Windows.Forms.Button()
         Me.C_TagHinzufuegen = New System.Windows.Forms.Button()
@@ -467,22 +469,23 @@ Partial Class F_Main
         Me.C_HeuteTimer.Size = New System.Drawing.Size(150, 17)
         Me.C_HeuteTimer.Text = "Automatisch aktualisieren"
         Me.C_HeuteTimer.UseVisualStyleBackColor = True
+        Me.C_HeuteTimer.Checked = True
         '
         'C_ChartEinstellungen2
         '
         Me.C_ChartEinstellungen2.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.C_ChartEinstellungen2.Location = New System.Drawing.Point(879, 7)
+        Me.C_ChartEinstellungen2.Location = New System.Drawing.Point(894, 7)
         Me.C_ChartEinstellungen2.Name = "C_ChartEinstellungen2"
-        Me.C_ChartEinstellungen2.Size = New System.Drawing.Size(110, 25)
+        Me.C_ChartEinstellungen2.Size = New System.Drawing.Size(95, 25)
         Me.C_ChartEinstellungen2.Text = "Messwerte..."
         Me.C_ChartEinstellungen2.UseVisualStyleBackColor = True
         '
         'C_ChartEinstellungen
         '
         Me.C_ChartEinstellungen.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.C_ChartEinstellungen.Location = New System.Drawing.Point(764, 7)
+        Me.C_ChartEinstellungen.Location = New System.Drawing.Point(794, 7)
         Me.C_ChartEinstellungen.Name = "C_ChartEinstellungen"
-        Me.C_ChartEinstellungen.Size = New System.Drawing.Size(110, 25)
+        Me.C_ChartEinstellungen.Size = New System.Drawing.Size(95, 25)
         Me.C_ChartEinstellungen.Text = "Skalierung..."
         Me.C_ChartEinstellungen.UseVisualStyleBackColor = True
         '
@@ -494,6 +497,8 @@ Partial Class F_Main
         Me.TabMonat.Controls.Add(Me.C_Jahr_TA)
         Me.TabMonat.Controls.Add(Me.L_Monat_TA)
         Me.TabMonat.Controls.Add(Me.C_Monat_TA)
+        Me.TabMonat.Controls.Add(Me.L_Tag_TA)
+        Me.TabMonat.Controls.Add(Me.C_Tag_TA)
         Me.TabMonat.Controls.Add(Me.C_ChartEinstellungen_TA)
         Me.TabMonat.Controls.Add(Me.C_ChartEinstellungen_TA2)
         Me.TabMonat.Controls.Add(Me.C_TagHinzufuegen)
@@ -634,10 +639,26 @@ Partial Class F_Main
         Me.C_Monat_TA.Name = "C_Monat_TA"
         Me.C_Monat_TA.Size = New System.Drawing.Size(100, 21)
         '
+        'L_Tag_TA
+        '
+        Me.L_Tag_TA.AutoSize = True
+        Me.L_Tag_TA.Location = New System.Drawing.Point(316, 12)
+        Me.L_Tag_TA.Name = "L_Tag_TA"
+        Me.L_Tag_TA.Size = New System.Drawing.Size(40, 13)
+        Me.L_Tag_TA.Text = "Tag:"
+        '
+        'C_Tag_TA
+        '
+        Me.C_Tag_TA.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.C_Tag_TA.FormattingEnabled = True
+        Me.C_Tag_TA.Location = New System.Drawing.Point(361, 9)
+        Me.C_Tag_TA.Name = "C_Tag_TA"
+        Me.C_Tag_TA.Size = New System.Drawing.Size(70, 21)
+        '
         'C_HideNull_TA
         '
         Me.C_HideNull_TA.AutoSize = True
-        Me.C_HideNull_TA.Location = New System.Drawing.Point(316, 11)
+        Me.C_HideNull_TA.Location = New System.Drawing.Point(441, 11)
         Me.C_HideNull_TA.Name = "C_HideNull_TA"
         Me.C_HideNull_TA.Size = New System.Drawing.Size(150, 17)
         Me.C_HideNull_TA.Text = "Nulllinien ausblenden"
@@ -646,36 +667,36 @@ Partial Class F_Main
         'C_TagBearbeiten
         '
         Me.C_TagBearbeiten.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.C_TagBearbeiten.Location = New System.Drawing.Point(879, 7)
+        Me.C_TagBearbeiten.Location = New System.Drawing.Point(894, 7)
         Me.C_TagBearbeiten.Name = "C_TagBearbeiten"
-        Me.C_TagBearbeiten.Size = New System.Drawing.Size(110, 25)
+        Me.C_TagBearbeiten.Size = New System.Drawing.Size(95, 25)
         Me.C_TagBearbeiten.Text = "Tag bearbeiten..."
         Me.C_TagBearbeiten.UseVisualStyleBackColor = True
         '
         'C_TagHinzufuegen
         '
         Me.C_TagHinzufuegen.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.C_TagHinzufuegen.Location = New System.Drawing.Point(764, 7)
+        Me.C_TagHinzufuegen.Location = New System.Drawing.Point(794, 7)
         Me.C_TagHinzufuegen.Name = "C_TagHinzufuegen"
-        Me.C_TagHinzufuegen.Size = New System.Drawing.Size(110, 25)
+        Me.C_TagHinzufuegen.Size = New System.Drawing.Size(95, 25)
         Me.C_TagHinzufuegen.Text = "Tag hinzufügen..."
         Me.C_TagHinzufuegen.UseVisualStyleBackColor = True
         '
         'C_ChartEinstellungen_TA2
         '
         Me.C_ChartEinstellungen_TA2.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.C_ChartEinstellungen_TA2.Location = New System.Drawing.Point(649, 7)
+        Me.C_ChartEinstellungen_TA2.Location = New System.Drawing.Point(694, 7)
         Me.C_ChartEinstellungen_TA2.Name = "C_ChartEinstellungen_TA2"
-        Me.C_ChartEinstellungen_TA2.Size = New System.Drawing.Size(110, 25)
+        Me.C_ChartEinstellungen_TA2.Size = New System.Drawing.Size(95, 25)
         Me.C_ChartEinstellungen_TA2.Text = "Messwerte..."
         Me.C_ChartEinstellungen_TA2.UseVisualStyleBackColor = True
         '
         'C_ChartEinstellungen_TA
         '
         Me.C_ChartEinstellungen_TA.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.C_ChartEinstellungen_TA.Location = New System.Drawing.Point(534, 7)
+        Me.C_ChartEinstellungen_TA.Location = New System.Drawing.Point(594, 7)
         Me.C_ChartEinstellungen_TA.Name = "C_ChartEinstellungen_TA"
-        Me.C_ChartEinstellungen_TA.Size = New System.Drawing.Size(110, 25)
+        Me.C_ChartEinstellungen_TA.Size = New System.Drawing.Size(95, 25)
         Me.C_ChartEinstellungen_TA.Text = "Skalierung..."
         Me.C_ChartEinstellungen_TA.UseVisualStyleBackColor = True
         '
@@ -819,18 +840,18 @@ Partial Class F_Main
         'C_ChartEinstellungen_JA2
         '
         Me.C_ChartEinstellungen_JA2.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.C_ChartEinstellungen_JA2.Location = New System.Drawing.Point(879, 7)
+        Me.C_ChartEinstellungen_JA2.Location = New System.Drawing.Point(894, 7)
         Me.C_ChartEinstellungen_JA2.Name = "C_ChartEinstellungen_JA2"
-        Me.C_ChartEinstellungen_JA2.Size = New System.Drawing.Size(110, 25)
+        Me.C_ChartEinstellungen_JA2.Size = New System.Drawing.Size(95, 25)
         Me.C_ChartEinstellungen_JA2.Text = "Messwerte..."
         Me.C_ChartEinstellungen_JA2.UseVisualStyleBackColor = True
         '
         'C_ChartEinstellungen_JA
         '
         Me.C_ChartEinstellungen_JA.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.C_ChartEinstellungen_JA.Location = New System.Drawing.Point(764, 7)
+        Me.C_ChartEinstellungen_JA.Location = New System.Drawing.Point(794, 7)
         Me.C_ChartEinstellungen_JA.Name = "C_ChartEinstellungen_JA"
-        Me.C_ChartEinstellungen_JA.Size = New System.Drawing.Size(110, 25)
+        Me.C_ChartEinstellungen_JA.Size = New System.Drawing.Size(95, 25)
         Me.C_ChartEinstellungen_JA.Text = "Skalierung..."
         Me.C_ChartEinstellungen_JA.UseVisualStyleBackColor = True
         '
@@ -920,6 +941,8 @@ Partial Class F_Main
     Friend WithEvents C_Jahr_TA As System.Windows.Forms.ComboBox
     Friend WithEvents L_Monat_TA As System.Windows.Forms.Label
     Friend WithEvents C_Monat_TA As System.Windows.Forms.ComboBox
+    Friend WithEvents L_Tag_TA As System.Windows.Forms.Label
+    Friend WithEvents C_Tag_TA As System.Windows.Forms.ComboBox
     Friend WithEvents C_ChartEinstellungen_TA As System.Windows.Forms.Button
     Friend WithEvents C_ChartEinstellungen_TA2 As System.Windows.Forms.Button
     Friend WithEvents C_TagHinzufuegen As System.Windows.Forms.Button

@@ -8,6 +8,7 @@ USE torvanor;
 
 CREATE TABLE tblversion (
   `Version` VARCHAR(10) NOT NULL DEFAULT '350',
+  `Produkt` VARCHAR(45) NOT NULL DEFAULT '',
   `Produkt1` VARCHAR(45) NOT NULL DEFAULT '',
   `Produkt2` VARCHAR(45) NOT NULL DEFAULT '',
   `Produkt3` VARCHAR(45) NOT NULL DEFAULT '',
@@ -67,7 +68,7 @@ CREATE TABLE tblversion (
   `OnlineUpdate` TINYINT(3) UNSIGNED NOT NULL DEFAULT 1
 ) ENGINE=MyISAM;
 
-INSERT INTO tblversion (Version, Produkt1, Waehrung, MAC) VALUES ('350', 'MT175', 'EUR', 'B8:27:EB:00:00:01');
+INSERT INTO tblversion (Version, Produkt, Produkt1, Waehrung, MAC) VALUES ('350', 'MT175', 'MT175', 'EUR', 'B8:27:EB:00:00:01');
 
 CREATE TABLE tbldevices (
   `Device_ID` INTEGER UNSIGNED NOT NULL AUTO_INCREMENT,

@@ -65,17 +65,20 @@ mkdir -p "$JAIL"/home/pi/{usb,welvalor/www,welvalor/emergency_backup}
 chmod 1777 "$JAIL/tmp"
 [ -e "$JAIL/bin/busybox" ] || cp /bin/busybox "$JAIL/bin/busybox"
 for applet in $("$JAIL/bin/busybox" --list); do
-    case "$applet" in reboot|hostname|date|df|mount|uname|busybox) continue ;; esac
+    case "$applet" in reboot|hostname|date|df|mount|uname|sh|busybox) continue ;; esac
     ln -sf /bin/busybox "$JAIL/bin/$applet"
 done
 [ -e "$JAIL/dev/null" ] || { mknod -m 666 "$JAIL/dev/null" c 1 3; mknod -m 666 "$JAIL/dev/zero" c 1 5; mknod -m 666 "$JAIL/dev/urandom" c 1 9; mknod -m 666 "$JAIL/dev/random" c 1 8; mknod -m 666 "$JAIL/dev/tty" c 5 0; }
 mountpoint -q "$JAIL/proc" || mount --bind /proc "$JAIL/proc"
 
-# the real openssl (for 'openssl passwd -apr1') with its libraries
-if [ ! -e "$JAIL/usr/bin/openssl" ]; then
-    cp /usr/bin/openssl "$JAIL/usr/bin/openssl"
-    for lib in $(ldd /usr/bin/openssl | grep -o '/[^ ]*'); do mkdir -p "$JAIL$(dirname "$lib")"; cp -L "$lib" "$JAIL$lib"; done
-fi
+# dash as /bin/sh (busybox's own shell would run its applets before the scripts below) and the
+# real openssl (for 'openssl passwd -apr1'), with their libraries
+for program in /bin/dash /usr/bin/openssl; do
+    target="$JAIL$program"; [ "$program" = /bin/dash ] && target="$JAIL/bin/sh"
+    [ -e "$target" ] && continue
+    cp "$program" "$target"
+    for lib in $(ldd "$program" | grep -o '/[^ ]*'); do mkdir -p "$JAIL$(dirname "$lib")"; [ -e "$JAIL$lib" ] || cp -L "$lib" "$JAIL$lib"; done
+done
 
 printf 'root:x:0:0:root:/root:/bin/sh\npi:x:%s:%s:pi:/home/pi:/bin/sh\n' "$pi_uid" "$pi_gid" > "$JAIL/etc/passwd"
 printf 'root:x:0:\npi:x:%s:\n' "$pi_gid" > "$JAIL/etc/group"
