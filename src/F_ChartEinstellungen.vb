@@ -156,7 +156,7 @@ Public Class F_ChartEinstellungen
 
         SaveSetting("Emviewer", "Einstellungen", "Chart_type" & meterNr, [cType])
 
-        For i As Integer = 0 To F_Main.C_Chart_JA.Series.Count - 3
+        For i As Integer = 0 To F_Main.C_Chart.Series.Count - 3
             F_Main.C_Chart.Series(i).ChartType = [cType]
         Next
 

@@ -415,7 +415,7 @@ Partial Public Class F_Einstellungen
         ' Web credentials are decoded with the crypt class only when a user is stored. The
         ' password uses the same instance.
         If Not web_user = "" Then
-            Dim Encryption As New crypt("CHANGE_ME_WEB_CRYPT_KEY")
+            Dim Encryption As New crypt("YOUR_CRYPT_KEY")
             T_WebPwdUser.Text = Encryption.DecryptData(web_user)
             T_WebPwdPassword.Text = Encryption.DecryptData(web_pwd)
 
@@ -542,7 +542,7 @@ Partial Public Class F_Einstellungen
 
     End Sub
 
-    Private Sub F_Einstellungen_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub F_Einstellungen_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         ' The main form's today timer is restarted if its checkbox asks for it and it is stopped.
         If Not F_Main.TimerHeute.Enabled And F_Main.C_HeuteTimer.Checked Then F_Main.TimerHeute.Enabled = True

@@ -272,7 +272,7 @@ Partial Public Class F_Einstellungen
                     ExecuteNonQuery(cmd2)
                 Else
                     ' A deactivated slot gets an empty model and its default name.
-                    cmd2.CommandText = "UPDATE torvanor.tblversion SET Produkt2 ='', Aliasname2 = 'Zähler 2', LK2_Serial =''"
+                    cmd2.CommandText = "UPDATE torvanor.tblversion SET Produkt2 ='', Aliasname2 = 'Zähler 2', Meter2_Serial =''"
                     ExecuteNonQuery(cmd2)
                 End If
 
@@ -280,7 +280,7 @@ Partial Public Class F_Einstellungen
                     cmd2.CommandText = "UPDATE torvanor.tblversion SET Produkt3 = @modell3, Aliasname3 = @name3, Meter3_Serial = @serial3"
                     ExecuteNonQuery(cmd2)
                 Else
-                    cmd2.CommandText = "UPDATE torvanor.tblversion SET Produkt3 ='', Aliasname3 = 'Zähler 3', LK3_Serial =''"
+                    cmd2.CommandText = "UPDATE torvanor.tblversion SET Produkt3 ='', Aliasname3 = 'Zähler 3', Meter3_Serial =''"
                     ExecuteNonQuery(cmd2)
                 End If
 
@@ -288,7 +288,7 @@ Partial Public Class F_Einstellungen
                     cmd2.CommandText = "UPDATE torvanor.tblversion SET Produkt4 = @modell4, Aliasname4 = @name4, Meter4_Serial = @serial4"
                     ExecuteNonQuery(cmd2)
                 Else
-                    cmd2.CommandText = "UPDATE torvanor.tblversion SET Produkt4 ='', Aliasname4 = 'Zähler 4', LK4_Serial =''"
+                    cmd2.CommandText = "UPDATE torvanor.tblversion SET Produkt4 ='', Aliasname4 = 'Zähler 4', Meter4_Serial =''"
                     ExecuteNonQuery(cmd2)
                 End If
 
@@ -505,7 +505,7 @@ Partial Public Class F_Einstellungen
             ' An empty Web_pwd means no password was stored, and deactivation then goes ahead
             ' without a prompt.
             If str_website_pwd <> "" Then
-                Dim cp As New crypt("CRYPT_KEY_PLACEHOLDER")
+                Dim cp As New crypt("YOUR_CRYPT_KEY")
                 str_website_pwd = cp.DecryptData(str_website_pwd)
 
                 F_Passwort.L_Info.Text = "Bitte geben Sie zur Deaktivierung das Passwort ein (oder das Master Passwort vom Hersteller):"

@@ -51,6 +51,7 @@ Public Class F_Main
 
         If ActivateSystem Then F_Aktivierung.ShowDialog()
         If Produkt1 = "" Then
+            F_Modellauswahl.C_Typ.SelectedItem = "Strom"
             F_Modellauswahl.ShowDialog()
             GetVersion()
         End If
@@ -302,7 +303,8 @@ Public Class F_Main
     ''' Today's readings of the selected meter; x is the hour of the day.
     ''' </summary>
     Public Sub LoadHeute()
-        If HeuteTimerMutex Then Exit Sub
+        ' The timer may tick before the load has chosen a meter.
+        If HeuteTimerMutex Or C_MeterSelection.SelectedItem Is Nothing Then Exit Sub
         HeuteTimerMutex = True
         Try
             Dim Meter As Integer = CInt(MeterKey())
@@ -545,10 +547,14 @@ Public Class F_Main
     Private Sub M_DB_Export_Click(sender As Object, e As EventArgs) Handles M_DB_Export.Click
         Dim Dialog As New SaveFileDialog With {.Filter = "SQL Datei (*.sql)|*.sql", .FileName = "Welvalor_" & Format(Now, "yyyyMMdd") & ".sql"}
         If Dialog.ShowDialog() <> DialogResult.OK Then Exit Sub
+        ExportDatabase(Dialog.FileName)
+    End Sub
+
+    Friend Sub ExportDatabase(FileName As String)
         F_ImportExport.Show()
         CheckMysqlConnection(True, False)
         Try
-            Using Datei As New IO.StreamWriter(Dialog.FileName, False, New System.Text.UTF8Encoding(False))
+            Using Datei As New IO.StreamWriter(FileName, False, New System.Text.UTF8Encoding(False))
                 Dim Tabellen As New List(Of String)
                 Dim cmd As New MySqlCommand("SHOW TABLES", db1_cn)
                 Using Rows As MySqlDataReader = cmd.ExecuteReader()

@@ -7,15 +7,7 @@ Public Class DeviceConnectionTests
     Public Sub ConnectOpensTheMainWindowAndRemembersTheHost()
         Dim ui As New Ui()
         Dim status As String = Nothing
-        ui.When(Of F_Login)(Sub(login)
-                                login.C_Server.Text = "127.0.0.1"
-                                login.C_Verbinden.PerformClick()
-                            End Sub)
-        ui.When(Of F_Main)(Sub(main)
-                               status = main.ToolLabel_Connection.Text
-                               main.Close()
-                           End Sub)
-        ui.Run(Sub() Forms.F_Login.ShowDialog())
+        WithMainWindow(ui, Sub(main) status = main.ToolLabel_Connection.Text)
 
         Assert.Equal("Verbunden mit: 127.0.0.1", status)
         Assert.Equal("127.0.0.1", GetSetting("Emviewer", "Verbindung", "Hostname", ""))

@@ -14,10 +14,10 @@ Public Class LoginTests
     <Fact>
     Public Sub NewHostGoesFirstAndTheFifthIsDropped()
         SetHistory("a", "b", "c", "d", "e")
-        Using login As New F_Login()
-            login.C_Server.Text = "f"
-            login.SaveLastConnections()
-        End Using
+        Call New Ui().Run(Sub()
+                         Forms.F_Login.C_Server.Text = "f"
+                         Forms.F_Login.SaveLastConnections()
+                     End Sub)
 
         Assert.Equal({"f", "a", "b", "c", "d"}, History())
         Assert.Equal("f", GetSetting("Emviewer", "Verbindung", "Hostname", ""))
@@ -26,10 +26,10 @@ Public Class LoginTests
     <Fact>
     Public Sub KnownHostOnlyBecomesTheDefault()
         SetHistory("a", "b", "c")
-        Using login As New F_Login()
-            login.C_Server.Text = "b"
-            login.SaveLastConnections()
-        End Using
+        Call New Ui().Run(Sub()
+                         Forms.F_Login.C_Server.Text = "b"
+                         Forms.F_Login.SaveLastConnections()
+                     End Sub)
 
         Assert.Equal({"a", "b", "c", "", ""}, History())
         Assert.Equal("b", GetSetting("Emviewer", "Verbindung", "Hostname", ""))

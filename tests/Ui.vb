@@ -10,7 +10,8 @@ Imports System.Threading
 Friend Class Ui
     Public ReadOnly Messages As New List(Of String)
     Private ReadOnly answers As New Queue(Of DialogResult)
-    Private ReadOnly steps As New Queue(Of Func(Of Boolean))
+    Private ReadOnly steps As New List(Of Func(Of Boolean))
+    Private stepFailure As Exception
 
     ''' <summary>The next message box gets this answer; without one queued it gets OK.</summary>
     Public Sub Answer(ParamArray results As DialogResult())
@@ -19,36 +20,71 @@ Friend Class Ui
         Next
     End Sub
 
-    ''' <summary>Queues a step: it runs on a tick where the form of type T is shown.</summary>
+    ''' <summary>
+    ''' Queues a step: it runs on a tick where the form of type T is shown, its Load done (a form
+    ''' is visible already while Load runs; Mono marks the Shown event in shown_raised).
+    ''' </summary>
     Public Sub [When](Of T As Form)(act As Action(Of T))
-        steps.Enqueue(Function()
-                          Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+        Dim shown As FieldInfo = GetType(Form).GetField("shown_raised", BindingFlags.NonPublic Or BindingFlags.Instance)
+        steps.Add(Function()
+                          Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso CBool(shown.GetValue(x)))
                           If f Is Nothing Then Return False
-                          steps.Dequeue()
                           ' Posted, so it runs outside the timer's tick: a window it opens lets the timer tick on.
-                          f.BeginInvoke(act, f)
+                          f.BeginInvoke(Sub()
+                                            Try
+                                                act(f)
+                                            Catch ex As Exception
+                                                If stepFailure Is Nothing Then stepFailure = ex
+                                            End Try
+                                        End Sub)
                           Return True
                       End Function)
     End Sub
 
+    ''' <summary>
+    ''' One thread is the program's UI thread for the whole test run: Mono's WinForms copes badly
+    ''' with a second one. Each Run hands it one piece of work and waits for it.
+    ''' </summary>
+    Private Shared ReadOnly work As New System.Collections.Concurrent.BlockingCollection(Of Action)
+    Private Shared uiThread As Thread
+
     Public Sub Run(program As Action, Optional timeoutSeconds As Integer = 120)
+        SyncLock work
+            If uiThread Is Nothing Then
+                uiThread = New Thread(Sub()
+                                          For Each item As Action In work.GetConsumingEnumerable()
+                                              item()
+                                          Next
+                                      End Sub)
+                uiThread.IsBackground = True
+                uiThread.SetApartmentState(ApartmentState.STA)
+                uiThread.Start()
+            End If
+        End SyncLock
         Dim failure As Exception = Nothing
-        Dim thread As New Thread(Sub()
-                                     Dim timer As New System.Windows.Forms.Timer With {.Interval = 150}
-                                     AddHandler timer.Tick, Sub() Tick()
-                                     timer.Start()
-                                     Try
-                                         program()
-                                     Catch ex As Exception
-                                         failure = ex
-                                     Finally
-                                         timer.Stop()
-                                     End Try
-                                 End Sub)
-        thread.SetApartmentState(ApartmentState.STA)
-        thread.Start()
-        If Not thread.Join(timeoutSeconds * 1000) Then Throw New TimeoutException("Ui.Run: " & String.Join(" | ", Messages))
-        If failure IsNot Nothing Then Throw New Exception("Ui.Run: " & failure.Message & " | " & String.Join(" | ", Messages), failure)
+        Dim done As New ManualResetEventSlim()
+        work.Add(Sub()
+                     Dim timer As New System.Windows.Forms.Timer With {.Interval = 150}
+                     AddHandler timer.Tick, Sub() Tick()
+                     timer.Start()
+                     Try
+                         program()
+                     Catch ex As Exception
+                         failure = ex
+                     Finally
+                         timer.Dispose()
+                         ' The program's windows go with the test, their timers too.
+                         Dim instances = Emviewer.My.MyProject.Forms
+                         For Each field As FieldInfo In instances.GetType().GetFields(BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
+                             Dim f As Form = TryCast(field.GetValue(instances), Form)
+                             If f IsNot Nothing Then f.Dispose()
+                         Next
+                         done.Set()
+                     End Try
+                 End Sub)
+        If Not done.Wait(timeoutSeconds * 1000) Then Throw New TimeoutException("Ui.Run: " & String.Join(" | ", Messages))
+        If failure Is Nothing Then failure = stepFailure
+        If failure IsNot Nothing Then Throw New Exception("Ui.Run: " & failure.ToString() & " | " & String.Join(" | ", Messages), failure)
     End Sub
 
     Private Sub Tick()
@@ -60,7 +96,11 @@ Friend Class Ui
                 Exit Sub
             End If
         Next
-        If steps.Count > 0 Then steps.Peek()()
+        ' A step leaves the list before it runs: a window it opens lets the timer tick on.
+        For Each [step] As Func(Of Boolean) In steps.ToList()
+            steps.Remove([step])
+            If Not [step]() Then steps.Add([step])
+        Next
     End Sub
 End Class
 

@@ -61,7 +61,7 @@ echo "pi:$PI_PASSWORD" | chpasswd
 pi_uid=$(id -u pi); pi_gid=$(id -g pi)
 
 mkdir -p "$JAIL"/{bin,sbin,usr/bin,usr/local/bin,lib,lib64,dev,proc,tmp,etc/network,etc/lighttpd/conf-enabled,etc/init.d,var/log,var/lib/dhcp,var/lib/welvalor}
-mkdir -p "$JAIL"/home/pi/{usb,welvalor/www,welvalor/emergency_backup}
+mkdir -p "$JAIL"/home/pi/{usb,welvalor/www/pages/config,welvalor/emergency_backup}
 chmod 1777 "$JAIL/tmp"
 [ -e "$JAIL/bin/busybox" ] || cp /bin/busybox "$JAIL/bin/busybox"
 for applet in $("$JAIL/bin/busybox" --list); do

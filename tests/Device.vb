@@ -1,0 +1,51 @@
+Imports MySql.Data.MySqlClient
+
+''' <summary>
+''' Direct access to the device stand-in (stubs/welvalor) for a test's own input and checks:
+''' its database and the files of its jail.
+''' </summary>
+Friend Module Device
+    Public Const Jail As String = "/srv/welvalor"
+    Public ReadOnly Year As String = CStr(Now.Year)
+
+    Public Function Sql(text As String, ParamArray values As Object()) As Object
+        Using connection As New MySqlConnection("server=127.0.0.1;user id=root;password=<password>;database=torvanor")
+            connection.Open()
+            Dim cmd As New MySqlCommand(text, connection)
+            For i As Integer = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>The stand-in's first state: meter 1 set up, no readings, no rates.</summary>
+    Public Sub Reset()
+        Sql("UPDATE tblversion SET Version = '350', Produkt = 'MT175', Produkt1 = 'MT175', Produkt2 = '', Produkt3 = '', Produkt4 = '', " &
+            "Wandlerfaktor1 = 1, Wandlerfaktor2 = 1, Activate_System = 0, Productkey = ''")
+        For n As Integer = 1 To 4
+            Sql("DELETE FROM tblemlog_" & Year & "_" & n)
+            Sql("DELETE FROM tblstatistik_" & Year & "_" & n)
+            Sql("DELETE FROM tblstatistik_" & n)
+        Next
+        Sql("DELETE FROM tblkostensatz")
+        SaveSetting("Emviewer", "Einstellungen", "MeterSelection", "0")
+        SaveSetting("Emviewer", "Einstellungen", "PiPassword", "")
+    End Sub
+
+    ''' <summary>Logs in to the stand-in as a user does and runs check on the shown main window.</summary>
+    Public Sub WithMainWindow(ui As Ui, check As Action(Of F_Main))
+        ui.When(Of F_Login)(Sub(login)
+                                login.C_Server.Text = "127.0.0.1"
+                                login.C_Verbinden.PerformClick()
+                            End Sub)
+        ui.When(Of F_Main)(Sub(main)
+                               Try
+                                   check(main)
+                               Finally
+                                   main.Close()
+                               End Try
+                           End Sub)
+        ui.Run(Sub() Forms.F_Login.ShowDialog())
+    End Sub
+End Module
