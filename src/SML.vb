@@ -61,6 +61,11 @@ Module SML
     ''' </summary>
     Private Function ReadElement(ByVal Data() As Byte, ByRef Position As Integer) As Object
         Dim First As Byte = Data(Position)
+        ' 00 is the end-of-message mark, the last element of every message.
+        If First = 0 Then
+            Position += 1
+            Return Nothing
+        End If
         Dim Type As Integer = First And &H70
         Dim Length As Integer = First And &HF
         Dim TLBytes As Integer = 1

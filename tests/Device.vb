@@ -43,7 +43,9 @@ Friend Module Device
                                Try
                                    check(main)
                                Finally
-                                   main.Close()
+                                   ' Hide ends the window's modal loop also where Mono refuses Close
+                                   ' after a dialog of the start was hidden.
+                                   main.Hide()
                                End Try
                            End Sub)
         ui.Run(Sub() Forms.F_Login.ShowDialog())
