@@ -3,7 +3,8 @@
 # Run as root; running it again is safe. It installs and starts:
 #  - MariaDB with the database torvanor (schema.sql; per-year tables of this year),
 #  - sshd and vsftpd for user pi, jailed in $JAIL with busybox and small device scripts,
-#  - the logger's TCP service on port 51000 (Logger/, a Visual Basic program),
+#  - the logger's TCP service on port 51000 and its mDNS announcement on the loopback
+#    (Logger/, a Visual Basic program),
 #  - the logger process gbr3 inside the jail.
 # Nothing the program sends over SSH can reach this machine's own files, time or host name.
 set -euo pipefail
@@ -13,7 +14,7 @@ DB_PASSWORD='<password>'
 PI_PASSWORD='<PI_PASSWORD>'
 export DEBIAN_FRONTEND=noninteractive
 
-packages="mariadb-server openssh-server vsftpd busybox-static openssl mono-complete"
+packages="mariadb-server openssh-server vsftpd busybox-static openssl iproute2 mono-complete"
 if ! dpkg -s $packages >/dev/null 2>&1; then
     apt-get update -q && apt-get install -y -q $packages
 fi
@@ -248,6 +249,9 @@ if ! pgrep -f "vsftpd /etc/vsftpd-welvalor.conf" >/dev/null; then
 fi
 
 # ---------------------------------------------------------------- logger service and process
+# mDNS stays on the loopback: multicast on lo and the mDNS group routed there.
+ip link set lo multicast on
+ip route replace 224.0.0.251/32 dev lo
 if ! pgrep -f "Welvalor.Logger.exe" >/dev/null; then
     dotnet build -nologo -v q "$here/Logger/Logger.vbproj" -o /opt/welvalor-logger >/dev/null
     nohup mono /opt/welvalor-logger/Welvalor.Logger.exe "$JAIL" >/var/log/welvalor-logger.log 2>&1 &
