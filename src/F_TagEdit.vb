@@ -35,7 +35,7 @@ Public Class F_TagEdit
 
         ' Datum must be in yyyyMMdd form, or ParseExact throws a FormatException before any query
         ' runs.
-        D_Datum.Text = Date.ParseExact(Datum, "yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) ' Format: yyyyMMdd
+        D_Datum.Value = Date.ParseExact(Datum, "yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) ' Format: yyyyMMdd
         ocmd.CommandText = "SELECT * FROM " & TabellenName(F_Main.C_Jahr_TA.Text, querry) & " WHERE Datum = @Datum"
         ocmd.Parameters.AddWithValue("@Datum", Datum)
         ExecuteReader(ocmd, reader)
