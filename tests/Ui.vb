@@ -26,19 +26,24 @@ Friend Class Ui
     ''' </summary>
     Public Sub [When](Of T As Form)(act As Action(Of T))
         Dim shown As FieldInfo = GetType(Form).GetField("shown_raised", BindingFlags.NonPublic Or BindingFlags.Instance)
+        [When](Function() Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso CBool(shown.GetValue(x))), Sub(f) act(CType(f, T)))
+    End Sub
+
+    ''' <summary>Queues a step that runs once find gives a form.</summary>
+    Public Sub [When](find As Func(Of Form), act As Action(Of Form))
         steps.Add(Function()
-                          Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso CBool(shown.GetValue(x)))
-                          If f Is Nothing Then Return False
-                          ' Posted, so it runs outside the timer's tick: a window it opens lets the timer tick on.
-                          f.BeginInvoke(Sub()
-                                            Try
-                                                act(f)
-                                            Catch ex As Exception
-                                                If stepFailure Is Nothing Then stepFailure = ex
-                                            End Try
-                                        End Sub)
-                          Return True
-                      End Function)
+                      Dim f As Form = find()
+                      If f Is Nothing Then Return False
+                      ' Posted, so it runs outside the timer's tick: a window it opens lets the timer tick on.
+                      f.BeginInvoke(Sub()
+                                        Try
+                                            act(f)
+                                        Catch ex As Exception
+                                            If stepFailure Is Nothing Then stepFailure = ex
+                                        End Try
+                                    End Sub)
+                      Return True
+                  End Function)
     End Sub
 
     ''' <summary>

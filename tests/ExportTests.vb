@@ -1,0 +1,90 @@
+Imports System.Globalization
+Imports System.Reflection
+Imports System.Threading
+Imports OfficeOpenXml
+
+''' <summary>J11: readings of a date and time range to CSV and XLSX through F_ExportCSV.</summary>
+Public Class ExportTests
+    Implements IDisposable
+
+    Private ReadOnly Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "emviewer-export")
+
+    Public Sub New()
+        Device.Reset()
+        IO.Directory.CreateDirectory(Folder)
+        Sql("INSERT INTO tblemlog_" & Year & "_1 (Datum, Uhrzeit, Val_180) VALUES (@p0, '230000', 1), (@p1, '120000', 2.5), (@p1, '140000', 3), (@p2, '090000', 4.25), (@p2, '110000', 5)",
+            Year & "0309", Year & "0310", Year & "0311")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Device.Reset()
+        IO.Directory.Delete(Folder, True)
+    End Sub
+
+    ''' <summary>Exports 10.03. 11:00 to 11.03. 10:00 with date, time and 1.8.0 into file.</summary>
+    Private Shared Sub ExportRange(ui As Ui, export As F_ExportCSV, file As String, xlsx As Boolean)
+        For Each box As CheckBox In {export.C_AktiveAktionen, export.C_181, export.C_182, export.C_280, export.C_281, export.C_282, export.C_170, export.C_171, export.C_172, export.C_173, export.C_270, export.C_271, export.C_272, export.C_273}
+            box.Checked = False
+        Next
+        export.C_Datum.Checked = True
+        export.C_Uhrzeit.Checked = True
+        export.C_180.Checked = True
+        export.C_Trennzeichen.SelectedItem = "Semikolon"
+        export.C_Dezimaltrennzeichen.SelectedItem = "Komma"
+        If xlsx Then export.RadioXLSX.Checked = True Else export.RadioCSV.Checked = True
+        Dim year As Integer = Now.Year
+        export.D_DatumVon.Value = New Date(year, 3, 10)
+        export.D_UhrzeitVon.Value = New Date(year, 3, 10, 11, 0, 0)
+        export.D_DatumBis.Value = New Date(year, 3, 11)
+        export.D_UhrzeitBis.Value = New Date(year, 3, 11, 10, 0, 0)
+        ' The save dialog gets the file name typed and its save button pressed.
+        Dim dialogForm As FieldInfo = GetType(FileDialog).GetField("form", BindingFlags.NonPublic Or BindingFlags.Instance)
+        ui.When(Function()
+                    Dim f As Form = dialogForm.GetValue(export.C_SaveDatei)
+                    Return If(f IsNot Nothing AndAlso f.Visible, f, Nothing)
+                End Function,
+                Sub(f)
+                    CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(export.C_SaveDatei), ComboBox).Text = file
+                    CType(GetType(FileDialog).GetField("openSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(export.C_SaveDatei), Button).PerformClick()
+                End Sub)
+        Dim before As Integer = ui.Messages.Count
+        export.C_Ok.PerformClick()
+        Dim waited As Integer = 0
+        Do While ui.Messages.Count = before And waited < 200
+            Application.DoEvents()
+            Thread.Sleep(50)
+            waited += 1
+        Loop
+    End Sub
+
+    <Fact>
+    Public Sub RangeGoesToCsvWithTheChosenSeparatorsAndToXlsx()
+        Dim csv As String = IO.Path.Combine(Folder, "range.csv")
+        Dim xlsx As String = IO.Path.Combine(Folder, "range.xlsx")
+        Dim ui As New Ui()
+        WithMainWindow(ui, Sub(main)
+                               Dim culture As CultureInfo = Thread.CurrentThread.CurrentCulture
+                               Thread.CurrentThread.CurrentCulture = New CultureInfo("de-DE")
+                               Try
+                                   ui.When(Of F_ExportCSV)(Sub(export)
+                                                               ExportRange(ui, export, csv, False)
+                                                               ExportRange(ui, export, xlsx, True)
+                                                               export.Hide()
+                                                           End Sub)
+                                   main.M_Export.PerformClick()
+                               Finally
+                                   Thread.CurrentThread.CurrentCulture = culture
+                               End Try
+                           End Sub)
+
+        Assert.Equal({"Daten erfolgreich exportiert!", "Daten erfolgreich exportiert!"}, ui.Messages)
+        Assert.Equal({"Datum;Uhrzeit;1_8_0", "10.03." & Year & ";12:00:00;2,5", "10.03." & Year & ";14:00:00;3", "11.03." & Year & ";09:00:00;4,25"},
+                     IO.File.ReadAllLines(csv).Select(Function(l) l.TrimEnd(";"c)).ToArray())
+        Using package As New ExcelPackage(New IO.FileInfo(xlsx))
+            Dim sheet As ExcelWorksheet = package.Workbook.Worksheets.First()
+            Assert.Equal(4, sheet.Dimension.End.Row)
+            Assert.Equal(4.25, CDbl(sheet.Cells(4, 3).Value))
+        End Using
+    End Sub
+
+End Class
