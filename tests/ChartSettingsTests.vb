@@ -9,7 +9,7 @@ Public Class ChartSettingsTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each key In {"Chart_181", "Chart_Series_180_Color", "Chart_Skalierung", "Chart_kwh_max", "Chart_watt_max"}
+        For Each key In {"Chart_181", "Chart_Series_180_Color", "Chart_Skalierung", "Chart_kwh_max", "Chart_watt_max", "Chart_180", "CSVExport_180"}
             Try
                 DeleteSetting("Emviewer", "Einstellungen", key)
             Catch ex As ArgumentException
@@ -53,6 +53,20 @@ Public Class ChartSettingsTests
         Assert.False(boxChecked)
         Assert.Equal(Color.Red.ToArgb(), colour.ToArgb())
         Assert.Equal(500, axis)
+    End Sub
+
+    <Fact>
+    Public Sub GasLabelsSaveUnderTheKeysOfTheirElectricityCounterparts()
+        Dim ui As New Ui()
+        WithMainWindow(ui, Sub(main)
+                               Forms.F_ChartEinstellungen2.C_180.Text = "3.0.0 Bezug Gesamt"
+                               Forms.F_ChartEinstellungen2.C_180.Checked = False
+                               Forms.F_ExportCSV.C_180.Text = "3.0.0 Bezug Gesamt"
+                               Forms.F_ExportCSV.C_180.Checked = False
+                           End Sub)
+
+        Assert.Equal("False", GetSetting("Emviewer", "Einstellungen", "Chart_180", ""))
+        Assert.Equal("False", GetSetting("Emviewer", "Einstellungen", "CSVExport_180", ""))
     End Sub
 
 End Class

@@ -56,6 +56,11 @@ Friend Class Ui
     Public Sub Run(program As Action, Optional timeoutSeconds As Integer = 120)
         SyncLock work
             If uiThread Is Nothing Then
+                ' At the end of the run the thread leaves its loop, so the test host can exit.
+                AddHandler AppDomain.CurrentDomain.ProcessExit, Sub()
+                                                                    work.CompleteAdding()
+                                                                    uiThread.Join(5000)
+                                                                End Sub
                 uiThread = New Thread(Sub()
                                           For Each item As Action In work.GetConsumingEnumerable()
                                               item()
