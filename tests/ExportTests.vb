@@ -21,8 +21,8 @@ Public Class ExportTests
         IO.Directory.Delete(Folder, True)
     End Sub
 
-    ''' <summary>Exports 10.03. 11:00 to 11.03. 10:00 with date, time and 1.8.0 into file.</summary>
-    Private Shared Sub ExportRange(ui As Ui, export As F_ExportCSV, file As String, xlsx As Boolean)
+    ''' <summary>Exports date, time and 1.8.0 of the range into file.</summary>
+    Private Shared Sub ExportRange(ui As Ui, export As F_ExportCSV, file As String, xlsx As Boolean, fromTime As Date, toTime As Date)
         For Each box As CheckBox In {export.C_AktiveAktionen, export.C_181, export.C_182, export.C_280, export.C_281, export.C_282, export.C_170, export.C_171, export.C_172, export.C_173, export.C_270, export.C_271, export.C_272, export.C_273}
             box.Checked = False
         Next
@@ -32,11 +32,10 @@ Public Class ExportTests
         export.C_Trennzeichen.SelectedItem = "Semikolon"
         export.C_Dezimaltrennzeichen.SelectedItem = "Komma"
         If xlsx Then export.RadioXLSX.Checked = True Else export.RadioCSV.Checked = True
-        Dim year As Integer = Now.Year
-        export.D_DatumVon.Value = New Date(year, 3, 10)
-        export.D_UhrzeitVon.Value = New Date(year, 3, 10, 11, 0, 0)
-        export.D_DatumBis.Value = New Date(year, 3, 11)
-        export.D_UhrzeitBis.Value = New Date(year, 3, 11, 10, 0, 0)
+        export.D_DatumVon.Value = fromTime.Date
+        export.D_UhrzeitVon.Value = fromTime
+        export.D_DatumBis.Value = toTime.Date
+        export.D_UhrzeitBis.Value = toTime
         ' The save dialog gets the file name typed and its save button pressed.
         Dim dialogForm As FieldInfo = GetType(FileDialog).GetField("form", BindingFlags.NonPublic Or BindingFlags.Instance)
         ui.When(Function()
@@ -57,18 +56,14 @@ Public Class ExportTests
         Loop
     End Sub
 
-    <Fact>
-    Public Sub RangeGoesToCsvWithTheChosenSeparatorsAndToXlsx()
-        Dim csv As String = IO.Path.Combine(Folder, "range.csv")
-        Dim xlsx As String = IO.Path.Combine(Folder, "range.xlsx")
-        Dim ui As New Ui()
+    ''' <summary>Runs the export window from the main window under the German culture.</summary>
+    Private Shared Sub WithExport(ui As Ui, work As Action(Of F_ExportCSV))
         WithMainWindow(ui, Sub(main)
                                Dim culture As CultureInfo = Thread.CurrentThread.CurrentCulture
                                Thread.CurrentThread.CurrentCulture = New CultureInfo("de-DE")
                                Try
                                    ui.When(Of F_ExportCSV)(Sub(export)
-                                                               ExportRange(ui, export, csv, False)
-                                                               ExportRange(ui, export, xlsx, True)
+                                                               work(export)
                                                                export.Hide()
                                                            End Sub)
                                    main.M_Export.PerformClick()
@@ -76,6 +71,18 @@ Public Class ExportTests
                                    Thread.CurrentThread.CurrentCulture = culture
                                End Try
                            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RangeGoesToCsvWithTheChosenSeparatorsAndToXlsx()
+        Dim csv As String = IO.Path.Combine(Folder, "range.csv")
+        Dim xlsx As String = IO.Path.Combine(Folder, "range.xlsx")
+        Dim fromTime As New Date(Now.Year, 3, 10, 11, 0, 0), toTime As New Date(Now.Year, 3, 11, 10, 0, 0)
+        Dim ui As New Ui()
+        WithExport(ui, Sub(export)
+                           ExportRange(ui, export, csv, False, fromTime, toTime)
+                           ExportRange(ui, export, xlsx, True, fromTime, toTime)
+                       End Sub)
 
         Assert.Equal({"Daten erfolgreich exportiert!", "Daten erfolgreich exportiert!"}, ui.Messages)
         Assert.Equal({"Datum;Uhrzeit;1_8_0", "10.03." & Year & ";12:00:00;2,5", "10.03." & Year & ";14:00:00;3", "11.03." & Year & ";09:00:00;4,25"},
@@ -85,6 +92,15 @@ Public Class ExportTests
             Assert.Equal(4, sheet.Dimension.End.Row)
             Assert.Equal(4.25, CDbl(sheet.Cells(4, 3).Value))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub ARangeOverSeveralDaysTakesTheDaysBetweenWhole()
+        Dim csv As String = IO.Path.Combine(Folder, "days.csv")
+        Dim ui As New Ui()
+        WithExport(ui, Sub(export) ExportRange(ui, export, csv, False, New Date(Now.Year, 3, 9, 22, 0, 0), New Date(Now.Year, 3, 11, 10, 0, 0)))
+
+        Assert.Equal({"23:00:00", "12:00:00", "14:00:00", "09:00:00"}, IO.File.ReadAllLines(csv).Skip(1).Select(Function(l) l.Split(";"c)(1)).ToArray())
     End Sub
 
 End Class
