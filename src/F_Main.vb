@@ -173,41 +173,15 @@ Public Class F_Main
         Dim ZP As String = If(MeterKey() <> "1", "_" & MeterKey(), "")
         Loading = True
 
-        RestoreScaling(F_ChartEinstellungen.R_Automatisch, F_ChartEinstellungen.R_Manuell, F_ChartEinstellungen.C_ChartType, "", ZP, "5")
-        Chart_Skalierung = GetSetting("Emviewer", "Einstellungen", "Chart_Skalierung" & ZP, "0") = "1"
-        F_ChartEinstellungen.N_kwh_min.Value = GetSetting("Emviewer", "Einstellungen", "Chart_kwh_min" & ZP, "0")
-        F_ChartEinstellungen.N_kwh_max.Value = GetSetting("Emviewer", "Einstellungen", "Chart_kwh_max" & ZP, "1")
-        F_ChartEinstellungen.N_watt_min.Value = GetSetting("Emviewer", "Einstellungen", "Chart_watt_min" & ZP, "0")
-        F_ChartEinstellungen.N_watt_max.Value = GetSetting("Emviewer", "Einstellungen", "Chart_watt_max" & ZP, "1")
-        F_ChartEinstellungen.N_Interval_x.Value = GetSetting("Emviewer", "Einstellungen", "Chart_interval_x" & ZP, "1")
-        F_ChartEinstellungen.N_Interval_y.Value = GetSetting("Emviewer", "Einstellungen", "Chart_interval_y" & ZP, "0")
-        If Chart_Skalierung Then
-            SetAxes(C_Chart, F_ChartEinstellungen.N_kwh_min.Value, F_ChartEinstellungen.N_kwh_max.Value, F_ChartEinstellungen.N_watt_min.Value, F_ChartEinstellungen.N_watt_max.Value, F_ChartEinstellungen.N_Interval_x.Value, F_ChartEinstellungen.N_Interval_y.Value)
-        End If
-
-        RestoreScaling(F_ChartEinstellungen_TA.R_Automatisch, F_ChartEinstellungen_TA.R_Manuell, F_ChartEinstellungen_TA.C_ChartType, "_TA", ZP, "11")
-        Chart_Skalierung_TA = GetSetting("Emviewer", "Einstellungen", "Chart_Skalierung_TA" & ZP, "0") = "1"
-        F_ChartEinstellungen_TA.N_kwh_min.Value = GetSetting("Emviewer", "Einstellungen", "Chart_kwh_min_TA" & ZP, "0")
-        F_ChartEinstellungen_TA.N_kwh_max.Value = GetSetting("Emviewer", "Einstellungen", "Chart_kwh_max_TA" & ZP, "1")
-        F_ChartEinstellungen_TA.N_betrag_min.Value = GetSetting("Emviewer", "Einstellungen", "Chart_betrag_min_TA" & ZP, "0")
-        F_ChartEinstellungen_TA.N_betrag_max.Value = GetSetting("Emviewer", "Einstellungen", "Chart_betrag_max_TA" & ZP, "1")
-        F_ChartEinstellungen_TA.N_Interval_x.Value = GetSetting("Emviewer", "Einstellungen", "Chart_interval_x_TA" & ZP, "1")
-        F_ChartEinstellungen_TA.N_Interval_y.Value = GetSetting("Emviewer", "Einstellungen", "Chart_interval_y_TA" & ZP, "0")
-        If Chart_Skalierung_TA Then
-            SetAxes(C_Chart_TA, F_ChartEinstellungen_TA.N_kwh_min.Value, F_ChartEinstellungen_TA.N_kwh_max.Value, F_ChartEinstellungen_TA.N_betrag_min.Value, F_ChartEinstellungen_TA.N_betrag_max.Value, F_ChartEinstellungen_TA.N_Interval_x.Value, F_ChartEinstellungen_TA.N_Interval_y.Value)
-        End If
-
-        RestoreScaling(F_ChartEinstellungen_JA.R_Automatisch, F_ChartEinstellungen_JA.R_Manuell, F_ChartEinstellungen_JA.C_ChartType, "_JA", ZP, "11")
-        Chart_Skalierung_JA = GetSetting("Emviewer", "Einstellungen", "Chart_Skalierung_JA" & ZP, "0") = "1"
-        F_ChartEinstellungen_JA.N_kwh_min.Value = GetSetting("Emviewer", "Einstellungen", "Chart_kwh_min_JA" & ZP, "0")
-        F_ChartEinstellungen_JA.N_kwh_max.Value = GetSetting("Emviewer", "Einstellungen", "Chart_kwh_max_JA" & ZP, "1")
-        F_ChartEinstellungen_JA.N_betrag_min.Value = GetSetting("Emviewer", "Einstellungen", "Chart_betrag_min_JA" & ZP, "0")
-        F_ChartEinstellungen_JA.N_betrag_max.Value = GetSetting("Emviewer", "Einstellungen", "Chart_betrag_max_JA" & ZP, "1")
-        F_ChartEinstellungen_JA.N_Interval_x.Value = GetSetting("Emviewer", "Einstellungen", "Chart_interval_x_JA" & ZP, "1")
-        F_ChartEinstellungen_JA.N_Interval_y.Value = GetSetting("Emviewer", "Einstellungen", "Chart_interval_y_JA" & ZP, "0")
-        If Chart_Skalierung_JA Then
-            SetAxes(C_Chart_JA, F_ChartEinstellungen_JA.N_kwh_min.Value, F_ChartEinstellungen_JA.N_kwh_max.Value, F_ChartEinstellungen_JA.N_betrag_min.Value, F_ChartEinstellungen_JA.N_betrag_max.Value, F_ChartEinstellungen_JA.N_Interval_x.Value, F_ChartEinstellungen_JA.N_Interval_y.Value)
-        End If
+        With F_ChartEinstellungen
+            Chart_Skalierung = RestoreScaling(C_Chart, "", "watt", ZP, "5", .R_Automatisch, .R_Manuell, .C_ChartType, .N_kwh_min, .N_kwh_max, .N_watt_min, .N_watt_max, .N_Interval_x, .N_Interval_y)
+        End With
+        With F_ChartEinstellungen_TA
+            Chart_Skalierung_TA = RestoreScaling(C_Chart_TA, "_TA", "betrag", ZP, "11", .R_Automatisch, .R_Manuell, .C_ChartType, .N_kwh_min, .N_kwh_max, .N_betrag_min, .N_betrag_max, .N_Interval_x, .N_Interval_y)
+        End With
+        With F_ChartEinstellungen_JA
+            Chart_Skalierung_JA = RestoreScaling(C_Chart_JA, "_JA", "betrag", ZP, "11", .R_Automatisch, .R_Manuell, .C_ChartType, .N_kwh_min, .N_kwh_max, .N_betrag_min, .N_betrag_max, .N_Interval_x, .N_Interval_y)
+        End With
 
         ' The check boxes switch the series on and off through their own handlers.
         With F_ChartEinstellungen2
@@ -262,10 +236,15 @@ Public Class F_Main
     End Sub
 
     ''' <summary>
-    ''' Selects the saved scaling mode and chart type in a scaling form; its handlers apply them.
+    ''' Restores a scaling form: mode, chart type and the manual values (its handlers apply mode
+    ''' and type), and for manual scaling the axes. Returns True for manual scaling.
     ''' </summary>
-    Private Sub RestoreScaling(Automatisch As RadioButton, Manuell As RadioButton, ChartType As ComboBox, Chart As String, ZP As String, DefaultType As String)
-        If GetSetting("Emviewer", "Einstellungen", "Chart_Skalierung" & Chart & ZP, "0") = "1" Then
+    Private Function RestoreScaling(Chart As Chart, Suffix As String, Y2Name As String, ZP As String, DefaultType As String,
+                                    Automatisch As RadioButton, Manuell As RadioButton, ChartType As ComboBox,
+                                    KwhMin As NumericUpDown, KwhMax As NumericUpDown, Y2Min As NumericUpDown, Y2Max As NumericUpDown,
+                                    IntervalX As NumericUpDown, IntervalY As NumericUpDown) As Boolean
+        Dim Manual As Boolean = GetSetting("Emviewer", "Einstellungen", "Chart_Skalierung" & Suffix & ZP, "0") = "1"
+        If Manual Then
             Manuell.Checked = True
         Else
             Manuell.Checked = False
@@ -273,27 +252,34 @@ Public Class F_Main
             Automatisch.Checked = True
         End If
         Dim TypeName As String = "StepLine"
-        Select Case GetSetting("Emviewer", "Einstellungen", "Chart_type" & Chart & ZP, DefaultType)
+        Select Case GetSetting("Emviewer", "Einstellungen", "Chart_type" & Suffix & ZP, DefaultType)
             Case "3" : TypeName = "Line"
             Case "11" : TypeName = "StackedColumn"
             Case "13" : TypeName = "Area"
         End Select
         ChartType.SelectedIndex = -1
         ChartType.SelectedItem = TypeName
-    End Sub
 
-    Private Shared Sub SetAxes(Chart As Chart, Ymin As Double, Ymax As Double, Y2min As Double, Y2max As Double, IntervalX As Double, IntervalY As Double)
-        With Chart.ChartAreas(0)
-            .AxisY.Minimum = Ymin
-            .AxisY.Maximum = Ymax
-            .AxisY2.Minimum = Y2min
-            .AxisY2.Maximum = Y2max
-            .AxisX.Interval = IntervalX
-            .AxisX2.Interval = IntervalX
-            .AxisY.Interval = IntervalY
-            .AxisY2.Interval = IntervalY
-        End With
-    End Sub
+        KwhMin.Value = GetSetting("Emviewer", "Einstellungen", "Chart_kwh_min" & Suffix & ZP, "0")
+        KwhMax.Value = GetSetting("Emviewer", "Einstellungen", "Chart_kwh_max" & Suffix & ZP, "1")
+        Y2Min.Value = GetSetting("Emviewer", "Einstellungen", "Chart_" & Y2Name & "_min" & Suffix & ZP, "0")
+        Y2Max.Value = GetSetting("Emviewer", "Einstellungen", "Chart_" & Y2Name & "_max" & Suffix & ZP, "1")
+        IntervalX.Value = GetSetting("Emviewer", "Einstellungen", "Chart_interval_x" & Suffix & ZP, "1")
+        IntervalY.Value = GetSetting("Emviewer", "Einstellungen", "Chart_interval_y" & Suffix & ZP, "0")
+        If Manual Then
+            With Chart.ChartAreas(0)
+                .AxisY.Minimum = KwhMin.Value
+                .AxisY.Maximum = KwhMax.Value
+                .AxisY2.Minimum = Y2Min.Value
+                .AxisY2.Maximum = Y2Max.Value
+                .AxisX.Interval = IntervalX.Value
+                .AxisX2.Interval = IntervalX.Value
+                .AxisY.Interval = IntervalY.Value
+                .AxisY2.Interval = IntervalY.Value
+            End With
+        End If
+        Return Manual
+    End Function
 
 #End Region
 
