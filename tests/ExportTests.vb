@@ -1,5 +1,4 @@
 Imports System.Globalization
-Imports System.Reflection
 Imports System.Threading
 Imports OfficeOpenXml
 
@@ -12,6 +11,8 @@ Public Class ExportTests
     Public Sub New()
         Device.Reset()
         IO.Directory.CreateDirectory(Folder)
+        ' The save dialog opens in the last folder; a missing one makes Mono's dialog complain.
+        SaveSetting("Emviewer", "CSVExport", "Pfad", Folder)
         Sql("INSERT INTO tblemlog_" & Year & "_1 (Datum, Uhrzeit, Val_180) VALUES (@p0, '230000', 1), (@p1, '120000', 2.5), (@p1, '140000', 3), (@p2, '090000', 4.25), (@p2, '110000', 5)",
             Year & "0309", Year & "0310", Year & "0311")
     End Sub
@@ -36,16 +37,7 @@ Public Class ExportTests
         export.D_UhrzeitVon.Value = fromTime
         export.D_DatumBis.Value = toTime.Date
         export.D_UhrzeitBis.Value = toTime
-        ' The save dialog gets the file name typed and its save button pressed.
-        Dim dialogForm As FieldInfo = GetType(FileDialog).GetField("form", BindingFlags.NonPublic Or BindingFlags.Instance)
-        ui.When(Function()
-                    Dim f As Form = dialogForm.GetValue(export.C_SaveDatei)
-                    Return If(f IsNot Nothing AndAlso f.Visible, f, Nothing)
-                End Function,
-                Sub(f)
-                    CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(export.C_SaveDatei), ComboBox).Text = file
-                    CType(GetType(FileDialog).GetField("openSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(export.C_SaveDatei), Button).PerformClick()
-                End Sub)
+        ui.SaveAs(export.C_SaveDatei, file)
         Dim before As Integer = ui.Messages.Count
         export.C_Ok.PerformClick()
         Dim waited As Integer = 0

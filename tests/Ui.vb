@@ -46,6 +46,19 @@ Friend Class Ui
                   End Function)
     End Sub
 
+    ''' <summary>Answers the save dialog the next time it is shown: file typed, save pressed.</summary>
+    Public Sub SaveAs(dialog As FileDialog, file As String)
+        Dim field = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)
+        [When](Function()
+                   Dim f As Form = field("form")
+                   Return If(f IsNot Nothing AndAlso f.Visible, f, Nothing)
+               End Function,
+               Sub(f)
+                   CType(field("fileNameComboBox"), ComboBox).Text = file
+                   CType(field("openSaveButton"), Button).PerformClick()
+               End Sub)
+    End Sub
+
     ''' <summary>
     ''' One thread is the program's UI thread for the whole test run: Mono's WinForms copes badly
     ''' with a second one. Each Run hands it one piece of work and waits for it.
