@@ -183,56 +183,46 @@ Public Class F_Main
             Chart_Skalierung_JA = RestoreScaling(C_Chart_JA, "_JA", "betrag", ZP, "11", .R_Automatisch, .R_Manuell, .C_ChartType, .N_kwh_min, .N_kwh_max, .N_betrag_min, .N_betrag_max, .N_Interval_x, .N_Interval_y)
         End With
 
-        ' The check boxes switch the series on and off through their own handlers.
+        ' The check boxes switch the series on and off through their own handlers; GetColors puts
+        ' the saved colours on the buttons, from where the series take them.
+        Dim Readings() As String = {"180", "181", "182", "280", "281", "282"}
+        Dim Amounts() As String = {"BetragBezug", "BetragLieferung", "DifferenzBezugLieferung"}
         With F_ChartEinstellungen2
-            For Each Box As KeyValuePair(Of CheckBox, String) In New Dictionary(Of CheckBox, String) From {
-                {.C_180, "180"}, {.C_181, "181"}, {.C_182, "182"}, {.C_280, "280"}, {.C_281, "281"}, {.C_282, "282"},
-                {.C_170, "170"}, {.C_171, "171"}, {.C_172, "172"}, {.C_173, "173"}, {.C_270, "270"}, {.C_271, "271"},
-                {.C_272, "272"}, {.C_273, "273"}, {.C_AktiveAktionen, "AktiveAktionen"}}
-                RestoreCheck(Box.Key, "Chart_" & Box.Value & ZP)
-            Next
             .GetColors()
-            Dim Colors() As Button = {.C_Color180, .C_Color181, .C_Color182, .C_Color280, .C_Color281, .C_Color282, .C_Color170, .C_Color171,
-                .C_Color172, .C_Color173, .C_Color270, .C_Color271, .C_Color272, .C_Color273, .C_ColorAktiveAktionen}
-            For i As Integer = 0 To Colors.Length - 1
-                C_Chart.Series(i).Color = Colors(i).BackColor
-            Next
+            RestoreSeries(C_Chart, "Chart_", ZP, Readings.Concat({"170", "171", "172", "173", "270", "271", "272", "273", "AktiveAktionen"}).ToArray(),
+                {.C_180, .C_181, .C_182, .C_280, .C_281, .C_282, .C_170, .C_171, .C_172, .C_173, .C_270, .C_271, .C_272, .C_273, .C_AktiveAktionen},
+                {.C_Color180, .C_Color181, .C_Color182, .C_Color280, .C_Color281, .C_Color282, .C_Color170, .C_Color171,
+                 .C_Color172, .C_Color173, .C_Color270, .C_Color271, .C_Color272, .C_Color273, .C_ColorAktiveAktionen})
         End With
         With F_ChartEinstellungen_TA2
-            For Each Box As KeyValuePair(Of CheckBox, String) In New Dictionary(Of CheckBox, String) From {
-                {.C_180_TA, "180"}, {.C_181_TA, "181"}, {.C_182_TA, "182"}, {.C_280_TA, "280"}, {.C_281_TA, "281"}, {.C_282_TA, "282"},
-                {.C_BetragBezug_TA, "BetragBezug"}, {.C_BetragLieferung_TA, "BetragLieferung"}, {.C_DifferenzBezugLieferung_TA, "DifferenzBezugLieferung"}}
-                RestoreCheck(Box.Key, "Chart_TA_" & Box.Value & ZP)
-            Next
             .GetColors()
-            Dim Colors() As Button = {.C_Color180, .C_Color181, .C_Color182, .C_Color280, .C_Color281, .C_Color282, .C_BetragBezug, .C_BetragLieferung, .C_DifferenzBezugLieferung}
-            For i As Integer = 0 To Colors.Length - 1
-                C_Chart_TA.Series(i).Color = Colors(i).BackColor
-            Next
+            RestoreSeries(C_Chart_TA, "Chart_TA_", ZP, Readings.Concat(Amounts).ToArray(),
+                {.C_180_TA, .C_181_TA, .C_182_TA, .C_280_TA, .C_281_TA, .C_282_TA, .C_BetragBezug_TA, .C_BetragLieferung_TA, .C_DifferenzBezugLieferung_TA},
+                {.C_Color180, .C_Color181, .C_Color182, .C_Color280, .C_Color281, .C_Color282, .C_BetragBezug, .C_BetragLieferung, .C_DifferenzBezugLieferung})
         End With
         With F_ChartEinstellungen_JA2
-            For Each Box As KeyValuePair(Of CheckBox, String) In New Dictionary(Of CheckBox, String) From {
-                {.C_180_JA, "180"}, {.C_181_JA, "181"}, {.C_182_JA, "182"}, {.C_280_JA, "280"}, {.C_281_JA, "281"}, {.C_282_JA, "282"},
-                {.C_BetragBezug_JA, "BetragBezug"}, {.C_BetragLieferung_JA, "BetragLieferung"}, {.C_DifferenzBezugLieferung_JA, "DifferenzBezugLieferung"}}
-                RestoreCheck(Box.Key, "Chart_JA_" & Box.Value & ZP)
-            Next
             .GetColors()
-            Dim Colors() As Button = {.C_Color180, .C_Color181, .C_Color182, .C_Color280, .C_Color281, .C_Color282, .C_BetragBezug, .C_BetragLieferung, .C_DifferenzBezugLieferung}
-            For i As Integer = 0 To Colors.Length - 1
-                C_Chart_JA.Series(i).Color = Colors(i).BackColor
-            Next
+            RestoreSeries(C_Chart_JA, "Chart_JA_", ZP, Readings.Concat(Amounts).ToArray(),
+                {.C_180_JA, .C_181_JA, .C_182_JA, .C_280_JA, .C_281_JA, .C_282_JA, .C_BetragBezug_JA, .C_BetragLieferung_JA, .C_DifferenzBezugLieferung_JA},
+                {.C_Color180, .C_Color181, .C_Color182, .C_Color280, .C_Color281, .C_Color282, .C_BetragBezug, .C_BetragLieferung, .C_DifferenzBezugLieferung})
         End With
 
         Loading = False
     End Sub
 
     ''' <summary>
-    ''' Sets the box to the saved state so that its handler runs with that state.
+    ''' Sets each box to its saved state so that its handler runs with that state (Prefix, key,
+    ''' meter suffix), and gives series i the colour of button i.
     ''' </summary>
-    Private Sub RestoreCheck(Box As CheckBox, Key As String)
-        Dim Checked As Boolean = CBool(GetSetting("Emviewer", "Einstellungen", Key, "True"))
-        Box.Checked = Not Checked
-        Box.Checked = Checked
+    Private Shared Sub RestoreSeries(Chart As Chart, Prefix As String, ZP As String, Keys() As String, Boxes() As CheckBox, Colors() As Button)
+        For i As Integer = 0 To Boxes.Length - 1
+            Dim Checked As Boolean = CBool(GetSetting("Emviewer", "Einstellungen", Prefix & Keys(i) & ZP, "True"))
+            Boxes(i).Checked = Not Checked
+            Boxes(i).Checked = Checked
+        Next
+        For i As Integer = 0 To Colors.Length - 1
+            Chart.Series(i).Color = Colors(i).BackColor
+        Next
     End Sub
 
     ''' <summary>
