@@ -114,13 +114,13 @@ Public Class F_ClearDB
                 System.Threading.Thread.Sleep(1000)
                 Application.DoEvents()
 
-                ' The "Alle" branch loops over meters 1 to 3.
+                ' The "Alle" branch loops over meters 1 to 4.
                 If C_MeterDevice.SelectedIndex = 0 Then     'Alle Zähler
                     Dim I As Integer = 1
                     Do
                         DeleteDB(I)
                         I = I + 1
-                    Loop While I <= 3
+                    Loop While I <= 4
                 Else    'Auswahl eines Zählers
                     DeleteDB(C_MeterDevice.SelectedIndex)
                 End If

@@ -30,10 +30,10 @@ Public Class RawDataTests
 
         Assert.Equal(BitConverter.ToString(sml).Replace("-", ""), shown(0))
         Assert.Equal("SML", shown(1))
-        Assert.Equal((12.3456).ToString(), shown(2))
+        Assert.Equal("12,3456", shown(2))
         Assert.StartsWith("/ISk5MT174-0001", shown(3))
         Assert.Equal("OBIS", shown(4))
-        Assert.Equal((12345.6789).ToString(), shown(5))
+        Assert.Equal("12345,6789", shown(5))
         Assert.Equal("Keine Daten", shown(6))
     End Sub
 

@@ -9,6 +9,8 @@ Imports System.Threading
 ''' </summary>
 Friend Class Ui
     Public ReadOnly Messages As New List(Of String)
+    ''' <summary>In a child process (Child.Main) each message box text is printed too.</summary>
+    Public Shared Echo As Boolean
     Private ReadOnly answers As New Queue(Of DialogResult)
     Private ReadOnly steps As New List(Of Func(Of Boolean))
     Private stepFailure As Exception
@@ -46,6 +48,11 @@ Friend Class Ui
                   End Function)
     End Sub
 
+    ''' <summary>Raises a control's event as the user's action does, e.g. Raise(box, "Leave").</summary>
+    Public Shared Sub Raise(control As Control, name As String)
+        GetType(Control).GetMethod("On" & name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
+    End Sub
+
     ''' <summary>Answers the save dialog the next time it is shown: file typed, save pressed.</summary>
     Public Sub SaveAs(dialog As FileDialog, file As String)
         Dim field = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)
@@ -72,7 +79,8 @@ Friend Class Ui
                 ' At the end of the run the thread leaves its loop, so the test host can exit.
                 AddHandler AppDomain.CurrentDomain.ProcessExit, Sub()
                                                                     work.CompleteAdding()
-                                                                    uiThread.Join(5000)
+                                                                    ' End runs this on the UI thread itself.
+                                                                    If Thread.CurrentThread IsNot uiThread Then uiThread.Join(5000)
                                                                 End Sub
                 uiThread = New Thread(Sub()
                                           For Each item As Action In work.GetConsumingEnumerable()
@@ -80,6 +88,8 @@ Friend Class Ui
                                           Next
                                       End Sub)
                 uiThread.IsBackground = True
+                ' The program is German: its forms write and parse dates as dd.MM.yyyy.
+                uiThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
                 uiThread.SetApartmentState(ApartmentState.STA)
                 uiThread.Start()
             End If
@@ -115,6 +125,7 @@ Friend Class Ui
             Dim textField As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             If textField IsNot Nothing AndAlso f.Visible Then
                 Messages.Add(CStr(textField.GetValue(f)))
+                If Echo Then Console.WriteLine(Messages.Last())
                 f.DialogResult = If(answers.Count > 0, answers.Dequeue(), DialogResult.OK)
                 Exit Sub
             End If

@@ -14,7 +14,7 @@ DB_PASSWORD='<password>'
 PI_PASSWORD='<PI_PASSWORD>'
 export DEBIAN_FRONTEND=noninteractive
 
-packages="mariadb-server openssh-server vsftpd busybox-static openssl iproute2 mono-complete"
+packages="mariadb-server openssh-server vsftpd busybox-static openssl procps iproute2 mono-complete"
 if ! dpkg -s $packages >/dev/null 2>&1; then
     apt-get update -q && apt-get install -y -q $packages
 fi
@@ -73,8 +73,8 @@ done
 mountpoint -q "$JAIL/proc" || mount --bind /proc "$JAIL/proc"
 
 # dash as /bin/sh (busybox's own shell would run its applets before the scripts below) and the
-# real openssl (for 'openssl passwd -apr1'), with their libraries
-for program in /bin/dash /usr/bin/openssl; do
+# real openssl (for 'openssl passwd -apr1') and pkill (busybox has none), with their libraries
+for program in /bin/dash /usr/bin/openssl /usr/bin/pkill; do
     target="$JAIL$program"; [ "$program" = /bin/dash ] && target="$JAIL/bin/sh"
     [ -e "$target" ] && continue
     cp "$program" "$target"
