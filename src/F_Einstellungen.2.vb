@@ -30,7 +30,7 @@ Partial Public Class F_Einstellungen
         D_Push_Resend.Format = DateTimePickerFormat.Custom
         D_Push_Resend.CustomFormat = "dd.MM.yyyy"
         ' The resend date starts at today and is shown as day.month.year.
-        D_Push_Resend.Text = Now()
+        D_Push_Resend.Value = Now()
 
         GetSteckdosen()
         GetRegeln()
