@@ -5,7 +5,8 @@
 #  - sshd and vsftpd for user pi, jailed in $JAIL with busybox and small device scripts,
 #  - the logger's TCP service on port 51000 and its mDNS announcement on the loopback
 #    (Logger/, a Visual Basic program),
-#  - the logger process gbr3 inside the jail.
+#  - the logger process gbr3 inside the jail,
+#  - the smart plugs on ports 8081-8083 (../plugs, a Visual Basic program).
 # Nothing the program sends over SSH can reach this machine's own files, time or host name.
 set -euo pipefail
 here=$(cd "$(dirname "$0")" && pwd)
@@ -256,8 +257,15 @@ if ! pgrep -f "Welvalor.Logger.exe" >/dev/null; then
     dotnet build -nologo -v q "$here/Logger/Logger.vbproj" -o /opt/welvalor-logger >/dev/null
     nohup mono /opt/welvalor-logger/Welvalor.Logger.exe "$JAIL" >/var/log/welvalor-logger.log 2>&1 &
 fi
+# the smart plugs that F_Steckdose switches, separate devices: stubs/plugs (Visual Basic)
+if ! pgrep -f "Welvalor.Plugs.exe" >/dev/null; then
+    dotnet build -nologo -v q "$here/../plugs/Plugs.vbproj" -o /opt/welvalor-plugs >/dev/null
+    nohup mono /opt/welvalor-plugs/Welvalor.Plugs.exe /var/lib/welvalor-plugs >/var/log/welvalor-plugs.log 2>&1 &
+fi
 if ! pgrep -x gbr3 >/dev/null; then
     nohup chroot --userspec=pi:pi "$JAIL" /home/pi/welvalor/welvalor.gambas >/dev/null 2>&1 &
 fi
-for i in $(seq 30); do (exec 3<>/dev/tcp/127.0.0.1/51000) 2>/dev/null && break; sleep 1; done
-echo "Welvalor stand-in runs on 127.0.0.1 (MariaDB 3306, SSH 22, FTP 21, logger 51000)."
+for port in 51000 8083; do
+    for i in $(seq 30); do (exec 3<>/dev/tcp/127.0.0.1/$port) 2>/dev/null && break; sleep 1; done
+done
+echo "Welvalor stand-in runs on 127.0.0.1 (MariaDB 3306, SSH 22, FTP 21, logger 51000; plugs 8081-8083)."
