@@ -53,14 +53,11 @@ Public Class DatabaseMaintenanceTests
         BreakLogTable()
         Dim status As String = Nothing
         Dim ui As New Ui()
-        WithMainWindow(ui, Sub(main)
-                               ui.When(Of F_DB_Diagnose)(Sub(form)
-                                                             status = CheckAndSelectBroken(form)
-                                                             form.C_Repair.PerformClick()
-                                                             form.C_Abbrechen.PerformClick()
-                                                         End Sub)
-                               main.M_DB_Diagnose.PerformClick()
-                           End Sub)
+        WithWindow(Of F_DB_Diagnose)(ui, Function(main) main.M_DB_Diagnose, Sub(form)
+                                                                            status = CheckAndSelectBroken(form)
+                                                                            form.C_Repair.PerformClick()
+                                                                            form.C_Abbrechen.PerformClick()
+                                                                        End Sub)
 
         Assert.Contains("Corrupt", status)
         Assert.StartsWith("Es wurden 1 Fehler gefunden!", ui.Messages(0))
@@ -72,14 +69,11 @@ Public Class DatabaseMaintenanceTests
     Public Sub ABrokenLogTableIsDropped()
         BreakLogTable()
         Dim ui As New Ui()
-        WithMainWindow(ui, Sub(main)
-                               ui.When(Of F_DB_Diagnose)(Sub(form)
-                                                             CheckAndSelectBroken(form)
-                                                             form.C_Delete.PerformClick()
-                                                             form.C_Abbrechen.PerformClick()
-                                                         End Sub)
-                               main.M_DB_Diagnose.PerformClick()
-                           End Sub)
+        WithWindow(Of F_DB_Diagnose)(ui, Function(main) main.M_DB_Diagnose, Sub(form)
+                                                                            CheckAndSelectBroken(form)
+                                                                            form.C_Delete.PerformClick()
+                                                                            form.C_Abbrechen.PerformClick()
+                                                                        End Sub)
 
         Assert.Null(Sql("SHOW TABLES LIKE '" & Broken & "'"))
         Assert.StartsWith("Es wurden keine Fehler gefunden!", ui.Messages.Last())
@@ -142,13 +136,10 @@ Public Class DatabaseMaintenanceTests
     ''' <summary>F_ClearDB with the list entry index (0 = "Alle"), both questions answered Yes.</summary>
     Private Shared Sub ClearMeter(index As Integer)
         Dim ui As New Ui()
-        WithMainWindow(ui, Sub(main)
-                               ui.When(Of F_ClearDB)(Sub(form)
-                                                         form.C_MeterDevice.SelectedIndex = index
-                                                         ui.Answer(DialogResult.Yes, DialogResult.Yes)
-                                                         form.C_Leeren.PerformClick()
-                                                     End Sub)
-                               main.M_ClearDB.PerformClick()
-                           End Sub)
+        WithWindow(Of F_ClearDB)(ui, Function(main) main.M_ClearDB, Sub(form)
+                                                                    form.C_MeterDevice.SelectedIndex = index
+                                                                    ui.Answer(DialogResult.Yes, DialogResult.Yes)
+                                                                    form.C_Leeren.PerformClick()
+                                                                End Sub)
     End Sub
 End Class

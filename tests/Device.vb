@@ -33,6 +33,30 @@ Friend Module Device
         SaveSetting("Emviewer", "Einstellungen", "PiPassword", "")
     End Sub
 
+    ''' <summary>Logs in, opens a window from a main window menu item, runs act on it once shown.</summary>
+    Public Sub WithWindow(Of T As Form)(ui As Ui, item As Func(Of F_Main, ToolStripMenuItem), act As Action(Of T))
+        WithMainWindow(ui, Sub(main)
+                               ui.When(Of T)(act)
+                               item(main).PerformClick()
+                           End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Opens the settings on one tab, runs act there and closes them; then main runs on the main
+    ''' window, if given.
+    ''' </summary>
+    Public Sub WithSettings(ui As Ui, tab As Func(Of F_Einstellungen, TabPage), act As Action(Of F_Einstellungen), Optional main As Action(Of F_Main) = Nothing)
+        WithMainWindow(ui, Sub(window)
+                               ui.When(Of F_Einstellungen)(Sub(form)
+                                                               form.TabControl1.SelectedTab = tab(form)
+                                                               act(form)
+                                                               form.C_Abbrechen.PerformClick()
+                                                           End Sub)
+                               window.M_Einstellungen.PerformClick()
+                               If main IsNot Nothing Then main(window)
+                           End Sub)
+    End Sub
+
     ''' <summary>Logs in to the stand-in as a user does and runs check on the shown main window.</summary>
     Public Sub WithMainWindow(ui As Ui, check As Action(Of F_Main))
         ui.When(Of F_Login)(Sub(login)

@@ -43,16 +43,12 @@ Public Class NetworkSettingsTests
     End Sub
 
     Public Shared Sub ChangeFixedAddress()
-        Dim ui As New Ui()
-        WithMainWindow(ui, Sub(main)
-                               ui.When(Of F_FixedIP)(Sub(form)
-                                                         Console.WriteLine("shown: {0}.{1}.{2}.{3}/{4}.{5}.{6}.{7}/{8}.{9}.{10}.{11}", form.N_IP1.Value, form.N_IP2.Value, form.N_IP3.Value, form.N_IP4.Value,
-                                                                           form.N_SUB1.Value, form.N_SUB2.Value, form.N_SUB3.Value, form.N_SUB4.Value, form.N_GATE1.Value, form.N_GATE2.Value, form.N_GATE3.Value, form.N_GATE4.Value)
-                                                         form.N_IP4.Value = 77
-                                                         form.C_Update.PerformClick()
-                                                     End Sub)
-                               main.M_FixedIP.PerformClick()
-                           End Sub)
+        WithWindow(Of F_FixedIP)(New Ui(), Function(main) main.M_FixedIP, Sub(form)
+                                                                             Console.WriteLine("shown: {0}.{1}.{2}.{3}/{4}.{5}.{6}.{7}/{8}.{9}.{10}.{11}", form.N_IP1.Value, form.N_IP2.Value, form.N_IP3.Value, form.N_IP4.Value,
+                                                                                               form.N_SUB1.Value, form.N_SUB2.Value, form.N_SUB3.Value, form.N_SUB4.Value, form.N_GATE1.Value, form.N_GATE2.Value, form.N_GATE3.Value, form.N_GATE4.Value)
+                                                                             form.N_IP4.Value = 77
+                                                                             form.C_Update.PerformClick()
+                                                                         End Sub)
     End Sub
 
     <Fact>
@@ -66,14 +62,10 @@ Public Class NetworkSettingsTests
     End Sub
 
     Public Shared Sub ChooseDhcp()
-        Dim ui As New Ui()
-        WithMainWindow(ui, Sub(main)
-                               ui.When(Of F_FixedIP)(Sub(form)
-                                                         form.C_EnableFix.Checked = False
-                                                         form.C_Update.PerformClick()
-                                                     End Sub)
-                               main.M_FixedIP.PerformClick()
-                           End Sub)
+        WithWindow(Of F_FixedIP)(New Ui(), Function(main) main.M_FixedIP, Sub(form)
+                                                                             form.C_EnableFix.Checked = False
+                                                                             form.C_Update.PerformClick()
+                                                                         End Sub)
     End Sub
 
     <Fact>
@@ -87,15 +79,11 @@ Public Class NetworkSettingsTests
     End Sub
 
     Public Shared Sub RenameDevice()
-        Dim ui As New Ui()
-        WithMainWindow(ui, Sub(main)
-                               ui.When(Of F_Hostname)(Sub(form)
-                                                          Console.WriteLine("shown: " & form.T_Hostname.Text)
-                                                          form.T_Hostname.Text = "keller-pi"
-                                                          form.C_Update.PerformClick()
-                                                      End Sub)
-                               main.M_Hostname.PerformClick()
-                           End Sub)
+        WithWindow(Of F_Hostname)(New Ui(), Function(main) main.M_Hostname, Sub(form)
+                                                                               Console.WriteLine("shown: " & form.T_Hostname.Text)
+                                                                               form.T_Hostname.Text = "keller-pi"
+                                                                               form.C_Update.PerformClick()
+                                                                           End Sub)
     End Sub
 
     <Fact>
@@ -108,10 +96,6 @@ Public Class NetworkSettingsTests
     End Sub
 
     Public Shared Sub ResetLeases()
-        Dim ui As New Ui()
-        WithMainWindow(ui, Sub(main)
-                               ui.When(Of F_DhcpLease)(Sub(form) form.C_Reset.PerformClick())
-                               main.M_DhcpLease.PerformClick()
-                           End Sub)
+        WithWindow(Of F_DhcpLease)(New Ui(), Function(main) main.M_DhcpLease, Sub(form) form.C_Reset.PerformClick())
     End Sub
 End Class

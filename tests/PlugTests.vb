@@ -24,17 +24,6 @@ Public Class PlugTests
         Return IO.File.ReadAllText(States & kind).Trim()
     End Function
 
-    Private Shared Sub OnPlugsTab(ui As Ui, act As Action(Of F_Einstellungen))
-        WithMainWindow(ui, Sub(main)
-                               ui.When(Of F_Einstellungen)(Sub(form)
-                                                               form.TabControl1.SelectedTab = form.TabWlanSteckdosen
-                                                               act(form)
-                                                               form.C_Abbrechen.PerformClick()
-                                                           End Sub)
-                               main.M_Einstellungen.PerformClick()
-                           End Sub)
-    End Sub
-
     ''' <summary>A new plug in F_Steckdose: Status, EIN, AUS (each label and stand-in state noted), then saved.</summary>
     Private Shared Sub NewPlug(ui As Ui, form As F_Einstellungen, seen As List(Of String), model As String, name As String, host As String, user As String, password As String, Optional ain As String = "", Optional kind As String = Nothing)
         ui.When(Of F_Steckdose)(Sub(plug)
@@ -66,7 +55,7 @@ Public Class PlugTests
     Public Sub EachKindIsSwitchedOnAndOffAndSaved()
         Dim seen As New List(Of String)
         Dim ui As New Ui()
-        OnPlugsTab(ui, Sub(form)
+        WithSettings(ui, Function(f) f.TabWlanSteckdosen, Sub(form)
                            NewPlug(ui, form, seen, "Shelly Plug S", "Shelly", "127.0.0.1:8081", "admin", "shelly", kind:="shelly")
                            NewPlug(ui, form, seen, "Delock WLAN Power Socket 11826", "Delock", "127.0.0.1:8082", "admin", "delock", kind:="delock")
                            NewPlug(ui, form, seen, "FRITZ!DECT 200/210", "Fritz", "127.0.0.1:8083", "fritz", "dect", "087610000001", "fritz")
@@ -91,7 +80,7 @@ Public Class PlugTests
         Sql("INSERT INTO tblaktionen (Regel_ID, Steckdose_ID, Zustand, Minuten) VALUES (1, @p0, 1, 5)", used)
         Dim status As String = Nothing, names As String = Nothing
         Dim ui As New Ui()
-        OnPlugsTab(ui, Sub(form)
+        WithSettings(ui, Function(f) f.TabWlanSteckdosen, Sub(form)
                            form.G_Steckdosen.Rows(0).Selected = True
                            ui.When(Of F_Steckdose)(Sub(plug)
                                                        plug.C_Status.PerformClick()

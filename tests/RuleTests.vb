@@ -37,9 +37,7 @@ Public Class RuleTests
         Dim plug As Long = CLng(Sql("SELECT Steckdose_ID FROM tblsteckdosen"))
         Dim saved As String = Nothing, action As String = Nothing, reload As String = Nothing, edited As String = Nothing, left As Integer = -1
         Dim ui As New Ui()
-        WithMainWindow(ui, Sub(main)
-                               ui.When(Of F_Einstellungen)(Sub(form)
-                                                               form.TabControl1.SelectedTab = form.TabWlanSteckdosen
+        WithSettings(ui, Function(f) f.TabWlanSteckdosen, Sub(form)
                                                                ui.When(Of F_Regel)(Sub(rule)
                                                                                        rule.T_Regelname.Text = "Überschuss"
                                                                                        Condition(ui, "2.7.0 Wirkleistung Lieferung Gesamt", "groesser", 2000, 5, 0, False, New Date(2026, 1, 1, 7, 30, 0))
@@ -74,10 +72,7 @@ Public Class RuleTests
                                                                ui.Answer(DialogResult.Yes)
                                                                form.C_RegelEntfernen.PerformClick()
                                                                left = form.G_Regeln.Rows.Count
-                                                               form.C_Abbrechen.PerformClick()
                                                            End Sub)
-                               main.M_Einstellungen.PerformClick()
-                           End Sub)
 
         Assert.Equal("2.7.0|groesser|2000|5|1|1|0|0730|2359 / 1.7.0|kleiner|500|2|2|1|1|0000|2359", saved)
         Assert.Equal("Überschuss|" & plug & "|1|10", action)

@@ -20,19 +20,6 @@ Public Class SettingsTests
         Device.Reset()
     End Sub
 
-    ''' <summary>Opens the settings from the main window, on the given tab, and runs act there.</summary>
-    Private Shared Sub WithSettings(ui As Ui, tab As Func(Of F_Einstellungen, TabPage), act As Action(Of F_Einstellungen), Optional main As Action(Of F_Main) = Nothing)
-        WithMainWindow(ui, Sub(window)
-                               ui.When(Of F_Einstellungen)(Sub(form)
-                                                               form.TabControl1.SelectedTab = tab(form)
-                                                               act(form)
-                                                               form.C_Abbrechen.PerformClick()
-                                                           End Sub)
-                               window.M_Einstellungen.PerformClick()
-                               If main IsNot Nothing Then main(window)
-                           End Sub)
-    End Sub
-
     Private Shared Function Version(column As String) As String
         Return CStr(Sql("SELECT " & column & " FROM tblversion"))
     End Function
