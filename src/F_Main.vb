@@ -14,7 +14,18 @@ Public Class F_Main
     Private ActivateSystem As Boolean
     Private Produkt1 As String = ""
 
+    ''' <summary>
+    ''' Mono leaves the forms a modal dialog disabled still disabled when the dialog is closed with
+    ''' Hide, as many of the program's dialogs are: the topmost shown modal form is enabled again.
+    ''' </summary>
+    Private Shared Sub EnableTopDialog(sender As Object, e As EventArgs)
+        Dim top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Modal)
+        If top IsNot Nothing AndAlso Not top.Enabled Then top.Enabled = True
+    End Sub
+
     Private Sub F_Main_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        RemoveHandler Application.Idle, AddressOf EnableTopDialog
+        AddHandler Application.Idle, AddressOf EnableTopDialog
         F_Connecting.Show()
         Application.DoEvents()
 
@@ -690,6 +701,11 @@ Public Class F_Main
 
     Private Sub M_Beenden_Click(sender As Object, e As EventArgs) Handles M_Beenden.Click
         Me.Close()
+    End Sub
+
+    ''' <summary>The login window waits hidden behind the main window: closing it ends the program.</summary>
+    Private Sub F_Main_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        End
     End Sub
 
 #End Region

@@ -67,9 +67,9 @@ Friend Module Device
                                Try
                                    check(main)
                                Finally
-                                   ' Hide ends the window's modal loop also where Mono refuses Close
-                                   ' after a dialog of the start was hidden.
-                                   main.Hide()
+                                   ' Once its dialogs are closed, also those closed with Hide, the main
+                                   ' window takes input again; Hide then ends it without ending the program.
+                                   ui.When(Function() If(main.Enabled, main, Nothing), Sub(f) f.Hide())
                                End Try
                            End Sub)
         ui.Run(Sub() Forms.F_Login.ShowDialog())
