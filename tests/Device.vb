@@ -22,7 +22,7 @@ Friend Module Device
     ''' <summary>The stand-in's first state: meter 1 set up, no readings, no rates.</summary>
     Public Sub Reset()
         Sql("UPDATE tblversion SET Version = '350', Produkt = 'MT175', Produkt1 = 'MT175', Produkt2 = '', Produkt3 = '', Produkt4 = '', " &
-            "Wandlerfaktor1 = 1, Wandlerfaktor2 = 1, Activate_System = 0, Productkey = ''")
+            "Aliasname2 = '', Wandlerfaktor1 = 1, Wandlerfaktor2 = 1, Activate_System = 0, Productkey = ''")
         For n As Integer = 1 To 4
             Sql("DELETE FROM tblemlog_" & Year & "_" & n)
             Sql("DELETE FROM tblstatistik_" & Year & "_" & n)
