@@ -11,7 +11,7 @@ Public Class DatabaseMaintenanceTests
     Private Shared ReadOnly Statements As String() = Tables.Select(Function(t) CreateStatement(t & "1")).ToArray()
 
     Private Shared Function CreateStatement(table As String) As String
-        Using connection As New MySql.Data.MySqlClient.MySqlConnection("server=127.0.0.1;user id=root;password=<password>;database=torvanor")
+        Using connection As New MySql.Data.MySqlClient.MySqlConnection(Device.Database)
             connection.Open()
             Using reader = New MySql.Data.MySqlClient.MySqlCommand("SHOW CREATE TABLE " & table, connection).ExecuteReader()
                 reader.Read()
@@ -107,10 +107,7 @@ Public Class DatabaseMaintenanceTests
         Assert.Equal(1L, Sql("SELECT COUNT(*) FROM tblstatistik_1"))
         Assert.Equal(100.0, Sql("SELECT P170_1 FROM tblverbrauch"))
         ' The logger was stopped and started again.
-        Globals.Server = "127.0.0.1"
-        Using ssh = Globals.sshConnect()
-            Assert.NotEqual("", ssh.RunCommand("pidof gbr3").Result)
-        End Using
+        Assert.NotEqual("", OnDevice("pidof gbr3"))
     End Sub
 
     Public Shared Sub ClearMeterTwo()

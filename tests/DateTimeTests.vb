@@ -33,10 +33,7 @@ Public Class DateTimeTests
 
         Assert.Equal("Europe/Berlin", shownZone)
         Assert.Equal("Europe/Vienna", IO.File.ReadAllText(Device.Jail & "/etc/timezone").Trim())
-        Globals.Server = "127.0.0.1"
-        Using ssh = Globals.sshConnect()
-            Assert.StartsWith("2031122413", ssh.RunCommand("date +%Y%m%d%H%M").Result)
-        End Using
+        Assert.StartsWith("2031122413", OnDevice("date +%Y%m%d%H%M"))
     End Sub
 
 End Class

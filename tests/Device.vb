@@ -7,15 +7,24 @@ Imports MySql.Data.MySqlClient
 Friend Module Device
     Public Const Jail As String = "/srv/welvalor"
     Public ReadOnly Year As String = CStr(Now.Year)
+    Public Const Database As String = "server=127.0.0.1;user id=root;password=<password>;database=torvanor"
 
     Public Function Sql(text As String, ParamArray values As Object()) As Object
-        Using connection As New MySqlConnection("server=127.0.0.1;user id=root;password=<password>;database=torvanor")
+        Using connection As New MySqlConnection(Database)
             connection.Open()
             Dim cmd As New MySqlCommand(text, connection)
             For i As Integer = 0 To values.Length - 1
                 cmd.Parameters.AddWithValue("@p" & i, values(i))
             Next
             Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>Runs a command on the device as pi, through the program's own SSH connection.</summary>
+    Public Function OnDevice(command As String) As String
+        Globals.Server = "127.0.0.1"
+        Using ssh = Globals.sshConnect()
+            Return ssh.RunCommand(command).Result
         End Using
     End Function
 

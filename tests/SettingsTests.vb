@@ -24,23 +24,16 @@ Public Class SettingsTests
         Return CStr(Sql("SELECT " & column & " FROM tblversion"))
     End Function
 
-    Private Shared Function LoggerProcess() As String
-        Globals.Server = "127.0.0.1"
-        Using ssh = Globals.sshConnect()
-            Return ssh.RunCommand("pidof gbr3").Result
-        End Using
-    End Function
-
     <Fact>
     Public Sub MeterTwoIsSwitchedOnWithAModelAndOffAgain()
-        Dim logger As String = LoggerProcess()
+        Dim logger As String = OnDevice("pidof gbr3")
 
         Dim output As String = Child.Run("SettingsTests.SwitchOnMeterTwo")
 
         Assert.Contains("models: SDM630-M SDM72D-M", output)
         Assert.Contains("Die Welvalor Firmware wurde neu gestartet", output)
         Assert.Equal("SDM630-M|Werkstatt|4711", Version("CONCAT_WS('|', Produkt2, Aliasname2, Meter2_Serial)"))
-        Assert.NotEqual(logger, LoggerProcess())
+        Assert.NotEqual(logger, OnDevice("pidof gbr3"))
 
         output = Child.Run("SettingsTests.SwitchOffMeterTwo")
 
@@ -232,10 +225,8 @@ Public Class SettingsTests
                      End Sub)
 
         Assert.Matches("^admin:\$apr1\$", setFile)
-        Using ssh = Globals.sshConnect()
-            Dim salt As String = setFile.Split("$"c)(2)
-            Assert.Equal(setFile.Substring(6).Trim(), ssh.RunCommand("openssl passwd -apr1 -salt " & salt & " 'Sonne'\''42'").Result.Trim())
-        End Using
+        Dim salt As String = setFile.Split("$"c)(2)
+        Assert.Equal(setFile.Substring(6).Trim(), OnDevice("openssl passwd -apr1 -salt " & salt & " 'Sonne'\''42'").Trim())
         Assert.Contains("auth.backend.htpasswd.userfile = ""/home/pi/welvalor/www/pages/config/.htpasswd""", setConf)
         Assert.Equal("admin", setUser)
         Assert.True(keptAfterWrong)
