@@ -48,7 +48,7 @@ Public Class F_DatumUhrzeit
                     D_Datum.Text = Date.ParseExact(reader(2) & "." & reader(1) & "." & reader(0), "dd.MM.yyyy", System.Globalization.CultureInfo.InvariantCulture)
                     ' Only hour and minute are used, so the seconds come out as 0; fields "14" and
                     ' "07" give 14:07:00.
-                    D_Uhrzeit.Text = Date.ParseExact(reader(3) & ":" & reader(4), "HH:mm", System.Globalization.CultureInfo.InvariantCulture)
+                    D_Uhrzeit.Value = Date.ParseExact(reader(3) & ":" & reader(4), "HH:mm", System.Globalization.CultureInfo.InvariantCulture)
                 Catch ex As Exception
                     MsgBox("Error: Datum/Uhrzeit konnte nicht ermittelt werden!", MsgBoxStyle.Critical)
                 End Try

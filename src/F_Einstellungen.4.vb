@@ -214,9 +214,8 @@ Partial Public Class F_Einstellungen
             End
         End Try
         Try
-            ' The remote file is looked up under /home/pi/usb/ by the file name chosen in the save
-            ' dialog.
-            ftp.DownloadFile(sSaveDatei, "/home/pi/usb/" & Path.GetFileName(Me.C_SaveDatei.FileName), CType(-1, FtpLocalExists), FtpVerify.None)
+            ' The remote file is the backup chosen in the list, under /home/pi/usb/.
+            ftp.DownloadFile(sSaveDatei, "/home/pi/usb/" & Me.L_BackupFiles.SelectedItems(0), CType(-1, FtpLocalExists), FtpVerify.None)
         Catch ex As Exception
             MsgBox("Backup Download: Fehler beim Download! Datei nicht erfolgreich gespeichert. " & ex.Message & " " & Server, MsgBoxStyle.Critical)
             Me.C_GetBackups.Enabled = True

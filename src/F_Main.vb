@@ -204,6 +204,8 @@ Public Class F_Main
                 {.C_180, .C_181, .C_182, .C_280, .C_281, .C_282, .C_170, .C_171, .C_172, .C_173, .C_270, .C_271, .C_272, .C_273, .C_AktiveAktionen},
                 {.C_Color180, .C_Color181, .C_Color182, .C_Color280, .C_Color281, .C_Color282, .C_Color170, .C_Color171,
                  .C_Color172, .C_Color173, .C_Color270, .C_Color271, .C_Color272, .C_Color273, .C_ColorAktiveAktionen})
+            ' The Aktive Aktionen area gets alpha 60, as F_ChartEinstellungen2 gives it.
+            C_Chart.Series(14).Color = Color.FromArgb(60, C_Chart.Series(14).Color)
         End With
         With F_ChartEinstellungen_TA2
             .GetColors()
@@ -606,6 +608,10 @@ Public Class F_Main
         F_Einstellungen.GetEinstellungen()
         F_Einstellungen.ShowDialog()
         GetVersion()
+        ' Meter names changed there show in the meter lists.
+        Loading = True
+        GetMeters()
+        Loading = False
         MeterChanged()
     End Sub
 

@@ -32,7 +32,7 @@ Public Class F_Passwort
     ''' This button is hidden unless a caller shows it.
     ''' </summary>
     Private Sub C_Standard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles C_Standard.Click
-        T_Passwort.Text = "DEFAULT_DEVICE_PASSWORD"
+        T_Passwort.Text = "<PI_PASSWORD>"
     End Sub
 
  

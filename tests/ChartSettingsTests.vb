@@ -19,11 +19,13 @@ Public Class ChartSettingsTests
 
     <Fact>
     Public Sub HiddenSeriesColourAndManualScaleSurviveARestart()
-        Dim axisAfterChange As Double
+        Dim axisAfterChange As Double, actionsApplied As Color
         Dim ui As New Ui()
         WithMainWindow(ui, Sub(main)
                                ui.When(Of F_ChartEinstellungen2)(Sub(settings)
                                                                      settings.C_181.Checked = False
+                                                                     settings.C_DefaulColors.PerformClick()
+                                                                     actionsApplied = main.C_Chart.Series(ChartRO.CHART_RO_AKT_AKTIONEN).Color
                                                                      settings.Close()
                                                                  End Sub)
                                main.C_ChartEinstellungen2.PerformClick()
@@ -40,11 +42,12 @@ Public Class ChartSettingsTests
         ' The colour as the colour dialog would have saved it.
         SaveSetting("Emviewer", "Einstellungen", "Chart_Series_180_Color", Color.Red.ToArgb().ToString())
 
-        Dim enabled As Boolean = True, boxChecked As Boolean = True, colour As Color, axis As Double
+        Dim enabled As Boolean = True, boxChecked As Boolean = True, colour As Color, actions As Color, axis As Double
         WithMainWindow(New Ui(), Sub(main)
                                      enabled = main.C_Chart.Series(ChartRO.CHART_RO_BEZUG_1_8_1_TARIF1).Enabled
                                      boxChecked = Forms.F_ChartEinstellungen2.C_181.Checked
                                      colour = main.C_Chart.Series(ChartRO.CHART_RO_BEZUG_1_8_0_GESAMT).Color
+                                     actions = main.C_Chart.Series(ChartRO.CHART_RO_AKT_AKTIONEN).Color
                                      axis = main.C_Chart.ChartAreas(0).AxisY.Maximum
                                  End Sub)
 
@@ -52,6 +55,8 @@ Public Class ChartSettingsTests
         Assert.False(enabled)
         Assert.False(boxChecked)
         Assert.Equal(Color.Red.ToArgb(), colour.ToArgb())
+        ' The see-through "Aktive Aktionen" area as the form gives it.
+        Assert.Equal(actionsApplied.ToArgb(), actions.ToArgb())
         Assert.Equal(500, axis)
     End Sub
 

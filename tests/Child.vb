@@ -17,9 +17,12 @@ Public Module Child
                                                             If Not returned Then ExitNow(0)
                                                         End Sub
         Dim dot As Integer = args(0).LastIndexOf("."c)
-        GetType(Child).Assembly.GetType("Emviewer.Tests." & args(0).Substring(0, dot)).GetMethod(args(0).Substring(dot + 1)).Invoke(Nothing, Nothing)
-        ' The program did not end.
-        returned = True
+        Try
+            GetType(Child).Assembly.GetType("Emviewer.Tests." & args(0).Substring(0, dot)).GetMethod(args(0).Substring(dot + 1)).Invoke(Nothing, Nothing)
+        Finally
+            ' The program did not end (the job returned or failed).
+            returned = True
+        End Try
         Return 3
     End Function
 

@@ -42,6 +42,19 @@ Public Class SettingsTests
         Assert.Equal("MT175", Version("Produkt1"))
     End Sub
 
+    <Fact>
+    Public Sub ARenamedMeterShowsItsNewNameInTheMeterBox()
+        Dim shown As String = Nothing
+        WithSettings(New Ui(), Function(f) f.TabAllgemein,
+                     Sub(form)
+                         form.T_MeterName1.Text = "Keller"
+                         form.C_ChangeModell1.PerformClick()
+                     End Sub,
+                     Sub(main) shown = main.C_MeterSelection.Text)
+
+        Assert.Equal("Keller", shown)
+    End Sub
+
     Public Shared Sub SwitchOnMeterTwo()
         WithSettings(New Ui(), Function(f) f.TabAllgemein,
                      Sub(form)
@@ -144,12 +157,12 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub AUsbBackupIsListedAndDownloadedByteForByte()
+    Public Sub AUsbBackupIsListedAndDownloadedByteForByteUnderAnotherName()
         Dim name As String = "backup_" & Year & "0102.ELB.gz"
         Dim content(4095) As Byte
         Call New Random(3).NextBytes(content)
         IO.File.WriteAllBytes(Device.Jail & "/home/pi/usb/" & name, content)
-        Dim target As String = IO.Path.Combine(IO.Path.GetTempPath(), name)
+        Dim target As String = IO.Path.Combine(IO.Path.GetTempPath(), "Sicherung.ELB.gz")
         IO.File.Delete(target)
         SaveSetting("Emviewer", "Backup", "Pfad", IO.Path.GetTempPath())
         Sql("UPDATE tblversion SET Auto_Backup = 1")

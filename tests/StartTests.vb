@@ -1,6 +1,6 @@
 Imports Ionic.Zip
 
-''' <summary>The checks of the main window's start (J4) and the crash report (J28).</summary>
+''' <summary>The checks of the main window's start (J4) and the crash report (J28, in a child process: it ends the program).</summary>
 Public Class StartTests
     Implements IDisposable
 
@@ -75,25 +75,88 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub AnUnhandledExceptionReachesTheCrashReport()
-        Dim ui As New Ui()
-        ui.Answer(DialogResult.No)
-        ui.Run(Sub()
-                   Forms.F_Main.Text = "Emviewer v.3.50"
-                   Dim thrown As Exception = Nothing
-                   Try
-                       Forms.F_TagEdit.GetDaten("kein Datum")
-                   Catch ex As Exception
-                       thrown = ex
-                   End Try
-                   ' What WindowsFormsApplicationBase does with an exception no handler caught; it would
-                   ' then end the program, which here is the test run.
-                   Dim raise = GetType(Microsoft.VisualBasic.ApplicationServices.WindowsFormsApplicationBase).GetMethod("OnUnhandledException", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-                   raise.Invoke(Emviewer.My.MyProject.Application, {New Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs(False, thrown)})
-               End Sub)
+    Public Sub TheFactoryPasswordIsChangedToTheStandardOne()
+        SetPiPassword("raspberry")
+        Try
+            WithMainWindow(New Ui(), Sub(main)
+                                     End Sub)
 
-        Assert.Single(ui.Messages)
-        Assert.StartsWith("Emviewer v.3.50 hat ein Problem erkannt und wird beendet.", ui.Messages(0))
+            Assert.True(CanLogIn("<PI_PASSWORD>"))
+            Assert.False(CanLogIn("raspberry"))
+            Assert.Equal("", GetSetting("Emviewer", "Einstellungen", "PiPassword", "x"))
+        Finally
+            SetPiPassword("<PI_PASSWORD>")
+        End Try
     End Sub
+
+    <Fact>
+    Public Sub AfterAWrongStoredPasswordTheStandardButtonConnects()
+        SaveSetting("Emviewer", "Einstellungen", "PiPassword", New crypt("<CRYPT_KEY>").EncryptData("falsch"))
+        Dim ui As New Ui()
+        ui.When(Of F_Passwort)(Sub(dialog)
+                                   dialog.C_Standard.PerformClick()
+                                   dialog.C_Ok.PerformClick()
+                               End Sub)
+        WithMainWindow(ui, Sub(main)
+                           End Sub)
+
+        Assert.Equal("<PI_PASSWORD>", New crypt("<CRYPT_KEY>").DecryptData(GetSetting("Emviewer", "Einstellungen", "PiPassword", "")))
+    End Sub
+
+    <Fact>
+    Public Sub AnUnhandledExceptionReachesTheCrashReportAndTheProgramEnds()
+        For Each job In {"StartTests.CrashAnsweredNo", "StartTests.CrashAnsweredYes"}
+            Assert.Contains("Emviewer v.3.50 hat ein Problem erkannt und wird beendet.", Child.Run(job))
+        Next
+    End Sub
+
+    Public Shared Sub CrashAnsweredNo()
+        Crash(DialogResult.No)
+    End Sub
+
+    Public Shared Sub CrashAnsweredYes()
+        Crash(DialogResult.Yes)
+    End Sub
+
+    ''' <summary>
+    ''' The program starts from its entry point and connects; then a fault on its UI thread is
+    ''' handed on as the message loop hands on one from an event handler.
+    ''' </summary>
+    Private Shared Sub Crash(answer As DialogResult)
+        Dim ui As New Ui()
+        ui.Answer(answer)
+        ui.When(Of F_Login)(Sub(login)
+                                login.C_Server.Text = "127.0.0.1"
+                                login.C_Verbinden.PerformClick()
+                            End Sub)
+        ui.When(Of F_Main)(Sub(main)
+                               Try
+                                   Forms.F_TagEdit.GetDaten("kein Datum")
+                               Catch ex As Exception
+                                   Application.OnThreadException(ex)
+                               End Try
+                           End Sub)
+        ui.Run(Sub() GetType(F_Main).Assembly.EntryPoint.Invoke(Nothing, {New String() {}}))
+    End Sub
+
+    ''' <summary>Sets pi's password on this machine, as the stand-in's start.sh does.</summary>
+    Private Shared Sub SetPiPassword(password As String)
+        Using p As Process = Process.Start(New ProcessStartInfo("chpasswd") With {.UseShellExecute = False, .RedirectStandardInput = True})
+            p.StandardInput.Write("pi:" & password & vbLf)
+            p.StandardInput.Close()
+            p.WaitForExit()
+        End Using
+    End Sub
+
+    Private Shared Function CanLogIn(password As String) As Boolean
+        Using ssh As New Renci.SshNet.SshClient("127.0.0.1", "pi", password)
+            Try
+                ssh.Connect()
+                Return True
+            Catch ex As Renci.SshNet.Common.SshAuthenticationException
+                Return False
+            End Try
+        End Using
+    End Function
 
 End Class

@@ -82,6 +82,8 @@ Partial Friend Class MyApplication
             End Try
             ' ##############################################################
         End If
+        ' Under Mono the message loop goes on after this handler, so the program ends here.
+        If e.ExitApplication Then End
     End Sub
 
     Private Function StringToHex(ByVal Data As String) As String

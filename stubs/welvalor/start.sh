@@ -58,7 +58,8 @@ EOF
 done
 
 # ---------------------------------------------------------------- user pi and the jail
-id pi >/dev/null 2>&1 || useradd -M -d /home/pi -s /bin/sh pi
+id pi >/dev/null 2>&1 || useradd -M -d /home/pi pi
+usermod -s /bin/bash pi   # the device's login shell (its echo knows -e)
 echo "pi:$PI_PASSWORD" | chpasswd
 pi_uid=$(id -u pi); pi_gid=$(id -g pi)
 
@@ -73,16 +74,17 @@ done
 [ -e "$JAIL/dev/null" ] || { mknod -m 666 "$JAIL/dev/null" c 1 3; mknod -m 666 "$JAIL/dev/zero" c 1 5; mknod -m 666 "$JAIL/dev/urandom" c 1 9; mknod -m 666 "$JAIL/dev/random" c 1 8; mknod -m 666 "$JAIL/dev/tty" c 5 0; }
 mountpoint -q "$JAIL/proc" || mount --bind /proc "$JAIL/proc"
 
-# dash as /bin/sh (busybox's own shell would run its applets before the scripts below) and the
-# real openssl (for 'openssl passwd -apr1') and pkill (busybox has none), with their libraries
-for program in /bin/dash /usr/bin/openssl /usr/bin/pkill; do
+# dash as /bin/sh (busybox's own shell would run its applets before the scripts below), bash as
+# pi's login shell, the real openssl (for 'openssl passwd -apr1') and pkill (busybox has none),
+# with their libraries
+for program in /bin/dash /bin/bash /usr/bin/openssl /usr/bin/pkill; do
     target="$JAIL$program"; [ "$program" = /bin/dash ] && target="$JAIL/bin/sh"
     [ -e "$target" ] && continue
     cp "$program" "$target"
     for lib in $(ldd "$program" | grep -o '/[^ ]*'); do mkdir -p "$JAIL$(dirname "$lib")"; [ -e "$JAIL$lib" ] || cp -L "$lib" "$JAIL$lib"; done
 done
 
-printf 'root:x:0:0:root:/root:/bin/sh\npi:x:%s:%s:pi:/home/pi:/bin/sh\n' "$pi_uid" "$pi_gid" > "$JAIL/etc/passwd"
+printf 'root:x:0:0:root:/root:/bin/sh\npi:x:%s:%s:pi:/home/pi:/bin/bash\n' "$pi_uid" "$pi_gid" > "$JAIL/etc/passwd"
 printf 'root:x:0:\npi:x:%s:\n' "$pi_gid" > "$JAIL/etc/group"
 
 tool() { cat > "$JAIL/usr/local/bin/$1"; chmod 755 "$JAIL/usr/local/bin/$1"; }
@@ -97,6 +99,18 @@ tool reboot <<'EOF'
 #!/bin/sh
 # Device stand-in: records the reboot request and does nothing else.
 echo "reboot $(date '+%Y-%m-%d %H:%M:%S')" >> /var/log/reboot-requests
+EOF
+tool passwd <<'EOF'
+#!/bin/sh
+# Device stand-in: 'passwd pi' reads the current password and the new one twice; the logger
+# service (outside the jail) checks the current one and sets the new one for pi.
+[ "${1:-pi}" = pi ] || { echo "passwd: You may not view or modify password information for $1." >&2; exit 1; }
+IFS= read -r old; IFS= read -r new; IFS= read -r again
+[ "$new" = "$again" ] || { echo "Sorry, passwords do not match." >&2; exit 10; }
+case "$(printf 'PASSWD\n%s\n%s' "$old" "$new" | nc 127.0.0.1 51000)" in
+    *PASSWD_DONE*) echo "passwd: password updated successfully" ;;
+    *) echo "passwd: Authentication token manipulation error" >&2; exit 10 ;;
+esac
 EOF
 tool hostname <<'EOF'
 #!/bin/sh
@@ -253,8 +267,14 @@ fi
 # mDNS stays on the loopback: multicast on lo and the mDNS group routed there.
 ip link set lo multicast on
 ip route replace 224.0.0.251/32 dev lo
-if ! pgrep -f "Welvalor.Logger.exe" >/dev/null; then
+# A logger built from other sources than these is replaced.
+logger_sum=$(cat "$here"/Logger/Logger.vb* | md5sum)
+if [ "$(cat /opt/welvalor-logger/sources.md5 2>/dev/null)" != "$logger_sum" ]; then
+    pkill -f "Welvalor.Logger.exe" || true
     dotnet build -nologo -v q "$here/Logger/Logger.vbproj" -o /opt/welvalor-logger >/dev/null
+    echo "$logger_sum" > /opt/welvalor-logger/sources.md5
+fi
+if ! pgrep -f "Welvalor.Logger.exe" >/dev/null; then
     nohup mono /opt/welvalor-logger/Welvalor.Logger.exe "$JAIL" >/var/log/welvalor-logger.log 2>&1 &
 fi
 # the smart plugs that F_Steckdose switches, separate devices: stubs/plugs (Visual Basic)

@@ -4,6 +4,9 @@
 '                              in the jail) as upper-case hex, NODATA when there is none
 '   SMBTEST;path;user;pwd   -> SMBTEST_DONE when WelvalorTestdatei.txt can be written to the
 '                              share path (a folder in the jail), else SMBTEST_FAILED
+'   PASSWD<LF>old<LF>new    -> from the jail's passwd: PASSWD_DONE when old is pi's password on
+'                              this machine and pi's password is now new, else PASSWD_FAILED;
+'                              no other account is touched
 '   anything else           -> CMD_UNKNOWN
 ' It also announces the device by multicast DNS on the loopback only: _welvalor._tcp on port 22
 ' with the host name of the jail's /etc/hostname and 127.0.0.1, once at start and on every query.
@@ -67,7 +70,23 @@ Module Logger
                 Return "SMBTEST_FAILED"
             End Try
         End If
+        If command.StartsWith("PASSWD" & vbLf) Then
+            Dim lines As String() = command.Split(ChrW(10))
+            If lines.Length <> 3 OrElse Run("/usr/sbin/unix_chkpwd", "pi nullok", lines(1) & ChrW(0)) <> 0 Then Return "PASSWD_FAILED"
+            Return If(Run("/usr/sbin/chpasswd", "", "pi:" & lines(2) & vbLf) = 0, "PASSWD_DONE", "PASSWD_FAILED")
+        End If
         Return "CMD_UNKNOWN"
+    End Function
+
+    ''' <summary>Runs a program with input (bytes as received) on its standard input; gives its exit code.</summary>
+    Private Function Run(program As String, arguments As String, input As String) As Integer
+        Using p As Process = Process.Start(New ProcessStartInfo(program, arguments) With {.UseShellExecute = False, .RedirectStandardInput = True})
+            Dim bytes As Byte() = Encoding.GetEncoding(28591).GetBytes(input)
+            p.StandardInput.BaseStream.Write(bytes, 0, bytes.Length)
+            p.StandardInput.Close()
+            p.WaitForExit()
+            Return p.ExitCode
+        End Using
     End Function
 
     Private Sub Announce()
