@@ -66,12 +66,17 @@ Friend Module Device
                            End Sub)
     End Sub
 
-    ''' <summary>Logs in to the stand-in as a user does and runs check on the shown main window.</summary>
-    Public Sub WithMainWindow(ui As Ui, check As Action(Of F_Main))
+    ''' <summary>Types the stand-in's address into the login window and connects, as a user does.</summary>
+    Public Sub LogIn(ui As Ui)
         ui.When(Of F_Login)(Sub(login)
                                 login.C_Server.Text = "127.0.0.1"
                                 login.C_Verbinden.PerformClick()
                             End Sub)
+    End Sub
+
+    ''' <summary>Logs in to the stand-in as a user does and runs check on the shown main window.</summary>
+    Public Sub WithMainWindow(ui As Ui, check As Action(Of F_Main))
+        LogIn(ui)
         ui.When(Of F_Main)(Sub(main)
                                Try
                                    check(main)

@@ -125,10 +125,7 @@ Public Class StartTests
     Private Shared Sub Crash(answer As DialogResult)
         Dim ui As New Ui()
         ui.Answer(answer)
-        ui.When(Of F_Login)(Sub(login)
-                                login.C_Server.Text = "127.0.0.1"
-                                login.C_Verbinden.PerformClick()
-                            End Sub)
+        LogIn(ui)
         ui.When(Of F_Main)(Sub(main)
                                Try
                                    Forms.F_TagEdit.GetDaten("kein Datum")
