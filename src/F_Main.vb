@@ -205,7 +205,7 @@ Public Class F_Main
                 {.C_Color180, .C_Color181, .C_Color182, .C_Color280, .C_Color281, .C_Color282, .C_Color170, .C_Color171,
                  .C_Color172, .C_Color173, .C_Color270, .C_Color271, .C_Color272, .C_Color273, .C_ColorAktiveAktionen})
             ' The Aktive Aktionen area gets alpha 60, as F_ChartEinstellungen2 gives it.
-            C_Chart.Series(14).Color = Color.FromArgb(60, C_Chart.Series(14).Color)
+            C_Chart.Series(ChartRO.CHART_RO_AKT_AKTIONEN).Color = Color.FromArgb(60, C_Chart.Series(ChartRO.CHART_RO_AKT_AKTIONEN).Color)
         End With
         With F_ChartEinstellungen_TA2
             .GetColors()
