@@ -49,6 +49,12 @@ Public Class F_Aktion
             If Me.Text = "Aktion bearbeiten" Then
                 ' Writes into the first selected row of the rule grid, so a row must be selected
                 ' before this form opens.
+                For i As Integer = 0 To F_Regel.G_Aktionen.Rows.Count - 1
+                    If i <> F_Regel.G_Aktionen.SelectedRows(0).Index AndAlso F_Regel.G_Aktionen.Rows(i).Cells("Steckdosenname").Value = Me.C_Steckdose.Text Then
+                        MsgBox("Steckdose bereits vorhanden! Bitte wählen Sie einen andere Steckdose.", MsgBoxStyle.Information)
+                        Exit Sub
+                    End If
+                Next i
                 F_Regel.G_Aktionen.Rows(F_Regel.G_Aktionen.SelectedRows(0).Index).Cells("Steckdosenname").Value = Me.C_Steckdose.Text
                 F_Regel.G_Aktionen.Rows(F_Regel.G_Aktionen.SelectedRows(0).Index).Cells("Zustand").Value = Me.C_Status.Text
                 F_Regel.G_Aktionen.Rows(F_Regel.G_Aktionen.SelectedRows(0).Index).Cells("Minuten").Value = Me.N_Minuten.Value.ToString
