@@ -43,7 +43,7 @@ Public Class F_Bedingung
         End If
         ' The reader is closed whether or not a row was found.
         reader.Close()
-        C_MeterDevice.SelectedItem = C_MeterDevice.Items(0) ' Zähler 1 auswählen
+        If C_MeterDevice.Items.Count > 0 Then C_MeterDevice.SelectedItem = C_MeterDevice.Items(0) ' Zähler 1 auswählen
     End Sub
 
     Private Sub C_Ok_Click(sender As Object, e As EventArgs) Handles C_Ok.Click
