@@ -66,6 +66,10 @@ Public Class F_DB_Diagnose
                         G_Datenbank.Rows(G_Datenbank.Rows.Count - 1).DefaultCellStyle.BackColor = Color.Red
                     End If
                 Catch ex As Exception
+                    If reader2 IsNot Nothing AndAlso Not reader2.IsClosed Then reader2.Close()
+                    DBErrorCount = DBErrorCount + 1
+                    G_Datenbank.Rows.Add(reader.GetString(0), ex.Message)
+                    G_Datenbank.Rows(G_Datenbank.Rows.Count - 1).DefaultCellStyle.BackColor = Color.Red
                 End Try
             Loop
         End If
@@ -90,6 +94,7 @@ Public Class F_DB_Diagnose
         Dim fp As SshClient
         Dim cmd As SshCommand
         Dim matches As String
+        Dim repairFailed As Boolean = False
         retval = 0
 
         C_Repair.Enabled = False
@@ -118,11 +123,15 @@ Public Class F_DB_Diagnose
                     If retval = 0 Then
                         retval = retval + 1
                         fp = sshConnect()
+                        Try
                         ' This removes the leftover .TMD file of the selected table in the
                         ' torvanor data directory, then reruns REPAIR.
                         cmd = fp.RunCommand("sudo rm " & ShellArg("/var/lib/mysql/torvanor/" & G_Datenbank.Rows.Item(G_Datenbank.SelectedRows(0).Index).Cells(0).Value & ".TMD"))
                         matches = cmd.Result
                         fp.Disconnect()
+                        Finally
+                            fp.Dispose()
+                        End Try
                         reader.Close()
                         Continue While
                     Else
@@ -132,12 +141,14 @@ Public Class F_DB_Diagnose
                     MsgBox(reader.GetString(3))
                 End If
             Catch ex As Exception
+                repairFailed = True
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
             End Try
             Exit While
         End While
 
         reader.Close()
-        MsgBox("Reparatur der Tabelle abgeschlossen", MsgBoxStyle.Information)
+        If Not repairFailed Then MsgBox("Reparatur der Tabelle abgeschlossen", MsgBoxStyle.Information)
 
         L_Status.Text = ""
         L_Status.Visible = False
@@ -147,7 +158,7 @@ Public Class F_DB_Diagnose
         ' The table list is rebuilt so the row colours show the state after the repair.
         C_CheckDB_Click(sender, e)
 
-        C_Repair.Enabled = True
+        G_Datenbank_Click(G_Datenbank, e)
         C_Abbrechen.Enabled = True
     End Sub
 
