@@ -113,6 +113,7 @@ Partial Public Class F_Datensatzanalyse
             Exit Sub
         End Try
 
+        Try
         If Client.Connected Then
             ' The upper bound of 4 gives five slots; only indices 0 to 3 are filled, one per
             ' GETMETERDATA_n request.
@@ -128,16 +129,12 @@ Partial Public Class F_Datensatzanalyse
             ' Requests go one at a time, and each answer is read before the next request.
             ' ReceiveData only recognises a frame as STX at the very start and ETX at the very
             ' end, so back-to-back answers would merge into one string.
-            SendData("GETMETERDATA_1", StreamWriter)
-            ' A reply that times out leaves partial or empty text in the slot. That text fails
-            ' both sentinel checks and is shown and parsed like a record.
-            ReceiveData(data_received(0), StreamReader, Client, 2000)
-            SendData("GETMETERDATA_2", StreamWriter)
-            ReceiveData(data_received(1), StreamReader, Client, 2000)
-            SendData("GETMETERDATA_3", StreamWriter)
-            ReceiveData(data_received(2), StreamReader, Client, 2000)
-            SendData("GETMETERDATA_4", StreamWriter)
-            ReceiveData(data_received(3), StreamReader, Client, 2000)
+            ' A failed send, or a reply that times out or lacks its frame, marks the slot as
+            ' NODATA, so it is shown as no data and not parsed.
+            If Not (SendData("GETMETERDATA_1", StreamWriter) AndAlso ReceiveData(data_received(0), StreamReader, Client, 2000)) Then data_received(0) = "NODATA"
+            If Not (SendData("GETMETERDATA_2", StreamWriter) AndAlso ReceiveData(data_received(1), StreamReader, Client, 2000)) Then data_received(1) = "NODATA"
+            If Not (SendData("GETMETERDATA_3", StreamWriter) AndAlso ReceiveData(data_received(2), StreamReader, Client, 2000)) Then data_received(2) = "NODATA"
+            If Not (SendData("GETMETERDATA_4", StreamWriter) AndAlso ReceiveData(data_received(3), StreamReader, Client, 2000)) Then data_received(3) = "NODATA"
 
             'Anzeige und Parsing 1. Datensatz
 
@@ -429,11 +426,12 @@ Partial Public Class F_Datensatzanalyse
                 T_Data_ASCII_4.Text = "Keine Daten"
             End If
         End If
-
-        ' Close also runs when Connected is False, and it releases the network stream used by the
-        ' reader and writer.
+        Finally
+        ' Close also runs when Connected is False or a read throws, and it releases the network
+        ' stream used by the reader and writer.
         Client.Close()
         EnableButtons(True)
+        End Try
 
     End Sub
 
@@ -470,15 +468,15 @@ Partial Public Class F_Datensatzanalyse
 
     ''' <summary>
     ''' Writes the command with no terminator and flushes at once, because StreamWriter buffers and
-    ''' the gateway would otherwise see nothing. Write errors are swallowed and the result is always
-    ''' True.
+    ''' the gateway would otherwise see nothing. A write error makes the result False, otherwise it
+    ''' is True.
     ''' </summary>
     Function SendData(ByVal data As String, ByVal streamwriter As StreamWriter) As Boolean
         Try
             streamwriter.Write(data)
             streamwriter.Flush()
         Catch ex As Exception
-
+            Return False
         End Try
         Return True
     End Function
