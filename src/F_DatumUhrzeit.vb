@@ -17,6 +17,7 @@ Public Class F_DatumUhrzeit
     Public Sub GetDateTime()
         Dim reader As String()
         Dim sshclient As Renci.SshNet.SshClient = sshConnect()
+        Try
 
         ' Europe/Berlin is preset so the combos hold a valid pair when the device's time zone
         ' cannot be read or is not a two-part name.
@@ -82,7 +83,10 @@ Public Class F_DatumUhrzeit
             MsgBox("Error: Zeitzone konnte nicht ermittelt werden!", MsgBoxStyle.Critical)
         End If
 
-        sshclient.Disconnect()
+        Finally
+            sshclient.Disconnect()
+            sshclient.Dispose()
+        End Try
 
     End Sub
 
@@ -92,11 +96,14 @@ Public Class F_DatumUhrzeit
         C_Reload.Enabled = False
         C_Abbrechen.Enabled = False
         C_Update.Enabled = False
-        GetDateTime()
-        ' C_Update must be enabled again for the form to close.
-        C_Reload.Enabled = True
-        C_Abbrechen.Enabled = True
-        C_Update.Enabled = True
+        Try
+            GetDateTime()
+        Finally
+            ' C_Update must be enabled again for the form to close.
+            C_Reload.Enabled = True
+            C_Abbrechen.Enabled = True
+            C_Update.Enabled = True
+        End Try
     End Sub
 
     Private Sub F_DatumUhrzeit_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
@@ -121,7 +128,9 @@ Public Class F_DatumUhrzeit
         C_TimeZoneCity.Enabled = False
         Dim SSHResult As Renci.SshNet.SshCommand
         Dim resultCommand As String
-        Dim sshclient As Renci.SshNet.SshClient = sshConnect()
+        Dim sshclient As Renci.SshNet.SshClient = Nothing
+        Try
+        sshclient = sshConnect()
 
         'Datum
         SSHResult = sshclient.RunCommand("sudo date +%Y%m%d -s """ & ConvertDateISO8601(D_Datum.Text) & """")
@@ -147,15 +156,23 @@ Public Class F_DatumUhrzeit
         ' Area and city are joined as e.g. "Europe/Berlin", so each city entry must be a zone name
         ' that exists on the device under that area.
         SSHResult = sshclient.RunCommand("sudo timedatectl set-timezone " & C_TimeZoneArea.Text & "/" & C_TimeZoneCity.Text)
+        If SSHResult.ExitStatus <> 0 Then
+            MsgBox("Error: Zeitzone konnte nicht gesetzt werden!", MsgBoxStyle.Critical) 'Err Msg
+        End If
 
-        sshclient.Disconnect()
-        ' C_Update must be enabled again before Me.Close(), otherwise FormClosing would cancel the
-        ' close and the dialog would stay open.
-        C_Reload.Enabled = True
-        C_Abbrechen.Enabled = True
-        C_Update.Enabled = True
-        C_TimeZoneArea.Enabled = True
-        C_TimeZoneCity.Enabled = True
+        Finally
+            If sshclient IsNot Nothing Then
+                sshclient.Disconnect()
+                sshclient.Dispose()
+            End If
+            ' C_Update must be enabled again before Me.Close(), otherwise FormClosing would cancel the
+            ' close and the dialog would stay open.
+            C_Reload.Enabled = True
+            C_Abbrechen.Enabled = True
+            C_Update.Enabled = True
+            C_TimeZoneArea.Enabled = True
+            C_TimeZoneCity.Enabled = True
+        End Try
         Me.Close()
 
     End Sub
