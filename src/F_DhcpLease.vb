@@ -10,14 +10,22 @@ Public Class F_DhcpLease
         ' Both buttons are disabled during the remote call so it cannot be started twice.
         C_Abbrechen.Enabled = False
         C_Reset.Enabled = False
-        Dim sshClient = sshConnect()
-
-        Dim sshCmd = sshClient.RunCommand("sudo rm /var/lib/dhcp/*")
-        error_ = sshCmd.Error.ToString()
-        sshClient.Disconnect()
-        MsgBox("DHCP Lease wurde zurückgesetzt.", MsgBoxStyle.Information)
+        Try
+            Dim sshClient = sshConnect()
+            Try
+                Dim sshCmd = sshClient.RunCommand("sudo rm /var/lib/dhcp/*")
+                error_ = sshCmd.Error.ToString()
+            Finally
+                sshClient.Disconnect()
+            End Try
+        Catch
+            C_Abbrechen.Enabled = True
+            C_Reset.Enabled = True
+            Throw
+        End Try
         ' The device restarts only when the command wrote nothing to its error stream.
         If error_ = "" Then
+            MsgBox("DHCP Lease wurde zurückgesetzt.", MsgBoxStyle.Information)
             Call F_WelvalorUpdate.RestartPi()
         Else
             C_Abbrechen.Enabled = True
