@@ -17,7 +17,7 @@ Partial Public Class F_Einstellungen
             T_MeterSerial1.Visible = False
             ' L_MeterNumber labels all serial fields together and is hidden only when none of them
             ' is visible.
-            If T_MeterSerial1.Visible = False And T_MeterSerial2.Visible = False And T_MeterSerial3.Visible = False Then
+            If T_MeterSerial1.Visible = False And T_MeterSerial2.Visible = False And T_MeterSerial3.Visible = False And T_MeterSerial4.Visible = False Then
                 L_MeterNumber.Visible = False
             End If
         End If
@@ -40,7 +40,7 @@ Partial Public Class F_Einstellungen
             T_MeterSerial2.Visible = True
         Else
             T_MeterSerial2.Visible = False
-            If T_MeterSerial1.Visible = False And T_MeterSerial2.Visible = False And T_MeterSerial3.Visible = False Then
+            If T_MeterSerial1.Visible = False And T_MeterSerial2.Visible = False And T_MeterSerial3.Visible = False And T_MeterSerial4.Visible = False Then
                 L_MeterNumber.Visible = False
             End If
         End If
@@ -61,7 +61,7 @@ Partial Public Class F_Einstellungen
             T_MeterSerial3.Visible = True
         Else
             T_MeterSerial3.Visible = False
-            If T_MeterSerial1.Visible = False And T_MeterSerial2.Visible = False And T_MeterSerial3.Visible = False Then
+            If T_MeterSerial1.Visible = False And T_MeterSerial2.Visible = False And T_MeterSerial3.Visible = False And T_MeterSerial4.Visible = False Then
                 L_MeterNumber.Visible = False
             End If
         End If
@@ -198,7 +198,7 @@ Partial Public Class F_Einstellungen
             ExecuteNonQuery(cmd)
 
         Catch ex As Exception
-
+            MsgBox("Die Einstellung konnte nicht gespeichert werden: " & ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub
@@ -261,7 +261,7 @@ Partial Public Class F_Einstellungen
             ExecuteNonQuery(cmd)
 
         Catch ex As Exception
-
+            MsgBox("Die Einstellung konnte nicht gespeichert werden: " & ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub
@@ -479,7 +479,7 @@ Partial Public Class F_Einstellungen
             ExecuteNonQuery(cmd)
 
         Catch ex As Exception
-
+            MsgBox("Die Einstellung konnte nicht gespeichert werden: " & ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub
@@ -509,7 +509,7 @@ Partial Public Class F_Einstellungen
             ExecuteNonQuery(cmd)
 
         Catch ex As Exception
-
+            MsgBox("Die Einstellung konnte nicht gespeichert werden: " & ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub
