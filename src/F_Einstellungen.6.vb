@@ -32,7 +32,7 @@ Partial Public Class F_Einstellungen
             com.CommandText = "UPDATE torvanor.tblversion SET CheckAndFixWlan ='" & flag & "'"
             ExecuteNonQuery(com)
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 
@@ -124,7 +124,7 @@ Partial Public Class F_Einstellungen
                     Dim Data As String = "mailreport" & _
                         "&subject=" & "Welvalor Bericht Testmail" & _
                         "&message=" & "Dies ist eine Welvalor Testmail." & _
-                        "&to=" & splitstring(i)
+                        "&to=" & Uri.EscapeDataString(splitstring(i))
 
                     Dim byteArray As Byte() = Encoding.UTF8.GetBytes(Data)
                     request.ContentType = "application/x-www-form-urlencoded"
@@ -132,6 +132,7 @@ Partial Public Class F_Einstellungen
                     Dim stream As Stream = request.GetRequestStream()
                     stream.Write(byteArray, 0, byteArray.Length)
                     stream.Close()
+                    request.GetResponse().Close()
                 Catch ex As Exception
 
                     MsgBox("Testmail konnte nicht versendet werden. An: " & splitstring(i) & "Error: " & ex.Message, MsgBoxStyle.Critical)
@@ -163,7 +164,7 @@ Partial Public Class F_Einstellungen
             ExecuteNonQuery(com)
             MsgBox("Ihr Welvalor Gerät wird Ihnen in den nächsten 1-2 Minuten den gewünschten Bericht zusenden. Bitte haben Sie etwas Geduld.", MsgBoxStyle.Information)
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 
@@ -238,6 +239,7 @@ Partial Public Class F_Einstellungen
 
         If T_smbpath.Text = "" Then
             MsgBox("Geben Sie zuerst einen Pfad, User und Passwort ein!", MsgBoxStyle.Exclamation)
+            TCP_Client.Close()
             Exit Sub
         End If
 
@@ -248,6 +250,7 @@ Partial Public Class F_Einstellungen
         Catch ex As Exception
             MsgBox(ex.Message)
             MsgBox("Keine Verbindung über TCP Port 51000. Bitte prüfen Sie ggf. Einstellungen in Ihrer Firewall oder Internet Security Software!", MsgBoxStyle.Exclamation)
+            TCP_Client.Close()
             Exit Sub
         End Try
 
@@ -343,7 +346,7 @@ Partial Public Class F_Einstellungen
             com.Parameters.AddWithValue("@smbpwd", EnDecrypt.Encrypt(T_smbpwd.Text))
             ExecuteNonQuery(com)
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 
