@@ -12,7 +12,7 @@ Public Class F_Emergency
         Dim PfadCapture As String
         Dim BackupOrt As String
         Dim result As String
-        Dim downloadStream As System.IO.FileStream
+        Dim downloadStream As System.IO.FileStream = Nothing
 
         ' When the connection has dropped, the state is reset so the user has to connect again.
         If sshClient.IsConnected = True Then
@@ -31,15 +31,6 @@ Public Class F_Emergency
                 ' Download can be pressed again.
                 If result = 2 Then Exit Sub
 
-                Try
-                    ' FileMode.CreateNew below throws if the file already exists, so an existing
-                    ' file is deleted first.
-                    If Dir(C_SaveDatei.FileName) <> "" Then Kill(C_SaveDatei.FileName)
-                Catch ex As Exception
-                    MsgBox("Fehler beim Öffnen der Datei. Zugriff verweigert", MsgBoxStyle.Critical)
-                    Exit Sub
-                End Try
-
                 'Pfad abrufen und prüfen und Filename
                 PfadCapture = C_SaveDatei.FileName
 
@@ -48,6 +39,15 @@ Public Class F_Emergency
                     MsgBox("Der Pfad oder Dateiname enthält Umlaute (Ä,Ö,Ü). Der Vorgang kann nicht durchgeführt werden. Bitte ändern in ae, oe oder ue.", MsgBoxStyle.Critical)
                     Exit Sub
                 End If
+
+                Try
+                    ' FileMode.CreateNew below throws if the file already exists, so an existing
+                    ' file is deleted first.
+                    If Dir(C_SaveDatei.FileName) <> "" Then Kill(C_SaveDatei.FileName)
+                Catch ex As Exception
+                    MsgBox("Fehler beim Öffnen der Datei. Zugriff verweigert", MsgBoxStyle.Critical)
+                    Exit Sub
+                End Try
 
                 'Download der Datei
                 T_Status.SelectionColor = Color.Black
@@ -81,6 +81,7 @@ Public Class F_Emergency
 
                 T_Status.SelectionColor = Color.Red
                 T_Status.AppendText("Fehler! " & ex.Message & vbCrLf)
+                If downloadStream IsNot Nothing Then downloadStream.Dispose()
 
             End Try
 
@@ -198,6 +199,7 @@ Verbindungsaufbau:
                 Else
 
                     PiPassword = F_Passwort.PasswordString
+                    CleanUpSshClient()
                     GoTo Verbindungsaufbau
 
                 End If
@@ -224,6 +226,7 @@ Verbindungsaufbau:
         T_Status.SelectionColor = Color.Black
         T_Status.AppendText("Prüfe Notfall Backup..." & vbCrLf)
 
+        Try
         If sshClient.Exists("/home/pi/welvalor/emergency_backup") = True Then
 
             T_Status.SelectionColor = Color.Black
@@ -243,6 +246,11 @@ Verbindungsaufbau:
 
         FileList = New List(Of SftpFile)
         FileList = sshClient.ListDirectory("/home/pi/welvalor/emergency_backup").ToList
+        Catch ex As Exception
+            T_Status.SelectionColor = Color.Red
+            T_Status.AppendText("Fehler! " & ex.Message & vbCrLf)
+            GoTo Abbruch
+        End Try
 
         ' ListDirectory also returns the "." and ".." entries, so a count of 2 means the backup
         ' directory is empty. This case falls through to Abbruch so the buttons are enabled again.
@@ -282,7 +290,12 @@ Verbindungsaufbau:
             Next
 
             ' The connection stays open only when a backup was found, because Download reuses it.
-            If C_Download.Enabled = False Then CleanUpSshClient()
+            If C_Download.Enabled = False Then
+                T_Status.SelectionColor = Color.Red
+                T_Status.AppendText("Kein Notfall Backup vorhanden!" & vbCrLf)
+                CleanUpSshClient()
+                C_Verbinden.Enabled = True
+            End If
 
             Cursor.Current = Cursors.Default ' Change the pointer to the default
 
