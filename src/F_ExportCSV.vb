@@ -37,7 +37,7 @@ Public Class F_ExportCSV
         Dim Datetime_From As DateTime
         Dim Datetime_to As DateTime
 
-        If C_Datum.Checked = False And C_Uhrzeit.Checked = False And C_180.Checked = False And C_181.Checked = False And C_182.Checked = False And C_280.Checked = False And C_281.Checked = False And C_282.Checked = False And C_170.Checked = False And C_171.Checked = False And C_172.Checked = False And C_173.Checked = False And C_270.Checked = False And C_271.Checked = False And C_272.Checked = False And C_273.Checked = False Then
+        If C_Datum.Checked = False And C_Uhrzeit.Checked = False And (C_180.Checked = False Or C_180.Visible = False) And (C_181.Checked = False Or C_181.Visible = False) And (C_182.Checked = False Or C_182.Visible = False) And (C_280.Checked = False Or C_280.Visible = False) And (C_281.Checked = False Or C_281.Visible = False) And (C_282.Checked = False Or C_282.Visible = False) And (C_170.Checked = False Or C_170.Visible = False) And (C_171.Checked = False Or C_171.Visible = False) And (C_172.Checked = False Or C_172.Visible = False) And (C_173.Checked = False Or C_173.Visible = False) And (C_270.Checked = False Or C_270.Visible = False) And (C_271.Checked = False Or C_271.Visible = False) And (C_272.Checked = False Or C_272.Visible = False) And (C_273.Checked = False Or C_273.Visible = False) And (C_AktiveAktionen.Checked = False Or C_AktiveAktionen.Visible = False) Then
             MsgBox("Bitte wählen Sie mindestens einen Wert aus!", MsgBoxStyle.Critical)
             Exit Sub
         End If
@@ -63,13 +63,12 @@ Public Class F_ExportCSV
 
         'Anzahl Tage aus Datumsangabe ermitteln
         Days = DateDiff(DateInterval.Hour, Datetime_From, Datetime_to)
-        ' Whole days from the hour difference. Up to 24 h counts as 0; beyond that it is hours /
-        ' 24 plus 0.49, rounded. 50 h gives 2.08 + 0.49 = 2.57, so 3; 48 h gives 2.49, so 2.
+        ' Whole days from the hour difference. Up to 24 h counts as 0; beyond that it is the
+        ' number of calendar days between the start date and the end date.
         If Days <= 24 Then
             Days = 0
         Else
-            Days = Days / 24
-            Days = Math.Round(Days + 0.49, 0)
+            Days = DateDiff(DateInterval.Day, Datetime_From.Date, Datetime_to.Date)
         End If
         'Tage bei gleichem Datum gleich 0 setzen
         If Days = 0 Then
@@ -286,6 +285,7 @@ Public Class F_ExportCSV
         Dim objWriter As StreamWriter
         Dim Val As String
         Dim XLSResult As Boolean
+        Dim XLSSaved As Boolean = True
 
         xlApp = New OfficeOpenXml.ExcelPackage()
         xlwbook1 = xlApp.Workbook
@@ -352,6 +352,8 @@ Public Class F_ExportCSV
         If C_Trennzeichen.Text = "Semikolon" Then
             Trenner = ";"
         End If
+
+        If Exportmode = "XLSX" Then Trenner = ";"
 
         If C_Dezimaltrennzeichen.Text = "Komma" Then
             dezimalTrenner = ","
@@ -511,9 +513,11 @@ Public Class F_ExportCSV
                 ' FileMode.Create overwrites any existing file.
                 fs = New FileStream(Dateiname, FileMode.Create)
                 xlApp.SaveAs(fs)
-                fs.Dispose()
             Catch ex As Exception
+                XLSSaved = False
                 MsgBox(ex.Message, MsgBoxStyle.Information)
+            Finally
+                If fs IsNot Nothing Then fs.Dispose()
             End Try
             Sheet1.Dispose()
             xlApp.Dispose()
@@ -535,7 +539,7 @@ Public Class F_ExportCSV
         DB_Read_Worker = Nothing
 
         GC.Collect()
-        MsgBox("Daten erfolgreich exportiert!", MsgBoxStyle.Information)
+        If XLSSaved Then MsgBox("Daten erfolgreich exportiert!", MsgBoxStyle.Information)
     End Sub
 
     Private Sub F_ExportCSV_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
