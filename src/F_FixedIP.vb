@@ -18,6 +18,7 @@ Public Class F_FixedIP
 
 
         Dim _sshClient = Globals.sshConnect
+        Try
         ' Standardwerte setzen
         Me.N_IP1.Value = 192
         Me.N_IP2.Value = 168
@@ -107,7 +108,9 @@ Public Class F_FixedIP
             MsgBox("Error: Netzwerkeinstellungen konnten nicht ermittelt werden!", MsgBoxStyle.Critical)
         End If
 
-        _sshClient.Disconnect()
+        Finally
+            _sshClient.Disconnect()
+        End Try
     End Sub
 
     ''' <summary>
@@ -160,6 +163,7 @@ Public Class F_FixedIP
 
         If result <> "" Then
             resultsplitted = Split(result, Chr(10))
+            ReDim Preserve resultsplitted(Math.Max(resultsplitted.Length - 1, 10))
             ' The checks use the fixed line positions produced by the writes above. Any change to
             ' the write order must be mirrored here.
             If resultsplitted(0) <> "auto lo" Then error1 = True
