@@ -18,10 +18,14 @@ Public Class F_Hostname
 
         Dim Hstm As String
         Dim client = sshConnect()
+        Try
         Dim command As Renci.SshNet.SshCommand = client.RunCommand("sudo hostname " & T_Hostname.Text) '-> setzen
         Hstm = command.Result
         command = client.RunCommand("sudo sh -c ""echo '" & T_Hostname.Text & "' > /etc/hostname""") '-> setzen
         Hstm = command.Result
+        ' sudo may warn on its error stream that the new name does not resolve yet, so a failed
+        ' write is told by its exit status.
+        If command.ExitStatus <> 0 Then Hstm = command.Error & command.ExitStatus
 
         ' The first write truncates /etc/hosts and the rest append, so this order rebuilds the
         ' file from scratch.
@@ -41,10 +45,16 @@ Public Class F_Hostname
             '***Ereignis*Fehler***'
         End Try
 
-        client.Disconnect()
+        Catch
+            C_Abbrechen.Enabled = True
+            C_Update.Enabled = True
+            Throw
+        Finally
+            client.Disconnect()
+        End Try
 
-        ' Only output from the /etc/hostname write decides success. Buttons come back only on
-        ' failure, because success restarts the device.
+        ' Only the /etc/hostname write, by its output or exit status, decides success. Buttons
+        ' come back only on failure, because success restarts the device.
         If Hstm = "" Then
             F_WelvalorUpdate.RestartPi()
         Else
@@ -67,6 +77,7 @@ Public Class F_Hostname
     Sub GetHostname()
         Dim Hstm As String
         Dim client = sshConnect()
+        Try
         Dim command As Renci.SshNet.SshCommand = client.RunCommand("hostname")
         Hstm = command.Result
         If Hstm <> "" Then
@@ -75,7 +86,9 @@ Public Class F_Hostname
         Else
             MsgBox("Error: Hostname nicht ermittelt werden!", MsgBoxStyle.Critical)
         End If
-        client.Disconnect()
+        Finally
+            client.Disconnect()
+        End Try
     End Sub
 
 End Class
