@@ -65,13 +65,14 @@ Public Class F_Info
             Dim wR As WebRequest = WebRequest.Create("http://www.vendor.example/Updates/Updater/report.php")
             wR.Credentials = CredentialCache.DefaultCredentials
             wR.Method = "POST"
-            Dim postString As String = "welvalor&subject=Welvalor_Debug&message=" & ToBase64("Debug:" & C_Debug.Checked & vbCrLf & "Productkey:" & L_ProductkeyValue.Text)
+            Dim postString As String = "welvalor&subject=Welvalor_Debug&message=" & Uri.EscapeDataString(ToBase64("Debug:" & C_Debug.Checked & vbCrLf & "Productkey:" & L_ProductkeyValue.Text))
             Dim byteArray As Byte() = System.Text.Encoding.UTF8.GetBytes(postString)
             wR.ContentType = "application/x-www-form-urlencoded"
             wR.ContentLength = byteArray.Length
             Dim dataStream As Stream = wR.GetRequestStream
             dataStream.Write(byteArray, 0, byteArray.Length)
             dataStream.Close()
+            wR.GetResponse().Close()
         Catch ex As Exception
         End Try
     End Sub
