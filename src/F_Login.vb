@@ -267,8 +267,12 @@ Public Class F_Login
                 Dim hostName As String = System.Net.Dns.GetHostName
                 Dim request As HttpWebRequest = CType(WebRequest.Create("http://updates.example/Updates/Updater/ip.php"), HttpWebRequest)
                 request.Method = "GET"
-                Dim response As HttpWebResponse = CType(request.GetResponse(), HttpWebResponse)
-                Dim ipAdress As String = New StreamReader(response.GetResponseStream()).ReadToEnd
+                Dim ipAdress As String
+                Using response As HttpWebResponse = CType(request.GetResponse(), HttpWebResponse)
+                    Using reader As New StreamReader(response.GetResponseStream())
+                        ipAdress = reader.ReadToEnd
+                    End Using
+                End Using
                 Dim Datum As String = Format(Now.Date, "yyyyMMdd")
 
                 ' The version "3.50" is sent as "350". The date is formatted yyyyMMdd.
