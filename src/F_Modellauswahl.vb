@@ -102,6 +102,9 @@ Public Class F_Modellauswahl
 
         C_Modell.Items.Clear()
         Command.CommandText = "SELECT * FROM torvanor.tbldevices "
+        ' If C_Typ is empty, the type defaults to Strom, as when the manufacturers were loaded.
+        Dim Typ As String = C_Typ.Text
+        If Typ = "" Then Typ = "Strom"
 
         If C_Schnittstelle.Text = "IR Schnittstelle" Then
             Command.CommandText &= " WHERE Interface = 'D0' AND Typ = @Typ "
@@ -111,7 +114,7 @@ Public Class F_Modellauswahl
             Command.CommandText &= " WHERE Interface = 'RS485' AND Typ = @Typ "
         End If
 
-        If C_Schnittstelle.Text = "S0 Schnittstelle" And C_Typ.Text = "Strom" Then
+        If C_Schnittstelle.Text = "S0 Schnittstelle" And Typ = "Strom" Then
             Command.CommandText &= " WHERE Interface = 'S0' AND Typ = @Typ "
         End If
 
@@ -122,7 +125,7 @@ Public Class F_Modellauswahl
         ' This is appended with AND, so C_Schnittstelle and C_Typ must match one of the WHERE
         ' branches above.
         Command.CommandText &= "AND Hersteller = @Hersteller ORDER BY Modell"
-        Command.Parameters.AddWithValue("@Typ", C_Typ.Text)
+        Command.Parameters.AddWithValue("@Typ", Typ)
         Command.Parameters.AddWithValue("@Hersteller", C_Hersteller.Text)
         ExecuteReader(Command, reader)
 
