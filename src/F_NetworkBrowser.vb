@@ -31,6 +31,7 @@ Public Class F_NetworkBrowser
                 serviceBrowser.StartBrowse("_welvalor._tcp", True)
             End If
         Catch ex As Exception
+            MsgBox("Die Gerätesuche konnte nicht gestartet werden: " & ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 
