@@ -303,7 +303,7 @@ Public Class F_Regel
     Private Sub C_BedingungEntfernen_Click(sender As Object, e As EventArgs) Handles C_BedingungEntfernen.Click
 
         ' Removal only changes the grid. The database rows are replaced on Ok.
-        If G_Bedingungen.Rows.Count = 0 Then Exit Sub
+        If G_Bedingungen.SelectedRows.Count = 0 Then Exit Sub
 
         Dim answer As MsgBoxResult
 
@@ -438,7 +438,7 @@ Public Class F_Regel
 
     Private Sub C_AktionEntfernen_Click(sender As Object, e As EventArgs) Handles C_AktionEntfernen.Click
 
-        If G_Aktionen.Rows.Count = 0 Then Exit Sub
+        If G_Aktionen.SelectedRows.Count = 0 Then Exit Sub
 
         Dim answer As MsgBoxResult
 
