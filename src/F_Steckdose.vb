@@ -531,10 +531,11 @@ Public Class F_Steckdose
                 req.Credentials = New System.Net.NetworkCredential(User, Password)
             End If
 
-            Dim resp As Net.HttpWebResponse = req.GetResponse()
+            Using resp As Net.HttpWebResponse = req.GetResponse()
             If resp.StatusCode = Net.HttpStatusCode.OK Then
-                Dim sr As New System.IO.StreamReader(resp.GetResponseStream())
-                responseData = sr.ReadToEnd()
+                Using sr As New System.IO.StreamReader(resp.GetResponseStream())
+                    responseData = sr.ReadToEnd()
+                End Using
                 If responseData <> "" Then
                     ' Replies longer than 50 characters are cut to 50 and marked with "...". An
                     ' empty reply shows nothing.
@@ -547,6 +548,7 @@ Public Class F_Steckdose
 
                 End If
             End If
+            End Using
         Catch ex As Exception
             MsgBox("Http Request fehlgeschalgen! Error: " & ex.Message, MsgBoxStyle.Critical)
             Return False
