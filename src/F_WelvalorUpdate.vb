@@ -34,9 +34,9 @@ Public Class F_WelvalorUpdate
         End If
         MkDir(Application.StartupPath + "\Update")
         'Update entpacken
-        Dim zips As ZipFile = ZipFile.Read(Filename)
-        zips.ExtractAll(Application.StartupPath + "\Update", ExtractExistingFileAction.OverwriteSilently)
-        zips.Dispose()
+        Using zips As ZipFile = ZipFile.Read(Filename)
+            zips.ExtractAll(Application.StartupPath + "\Update", ExtractExistingFileAction.OverwriteSilently)
+        End Using
         'Welvalor.gambas anhalten
         Dim session As SshClient = sshConnect()
         Dim result As SshCommand
@@ -149,6 +149,8 @@ Public Class F_WelvalorUpdate
                 Try
                     sftp.UploadFile(stream, "/home/pi/welvalor/welvalor.gambas")
                 Catch ex As Exception
+                    stream.Dispose()
+                    sftp.Dispose()
                     Return 2
                 End Try
             Else
@@ -156,10 +158,12 @@ Public Class F_WelvalorUpdate
             End If
             stream.Dispose()
         Else
+            sftp.Dispose()
             Return 1
         End If
 
         If sftp.Exists("/home/pi/welvalor/welvalor.gambas") = False Then
+            sftp.Dispose()
             Return 4
         Else
             If sftp.IsConnected = True Then
@@ -198,6 +202,8 @@ Public Class F_WelvalorUpdate
                 Try
                     sftp.UploadFile(stream, FileTo)
                 Catch ex As Exception
+                    stream.Dispose()
+                    sftp.Dispose()
                     Return 2
                 End Try
             Else
@@ -205,10 +211,12 @@ Public Class F_WelvalorUpdate
             End If
             stream.Dispose()
         Else
+            sftp.Dispose()
             Return 1
         End If
 
         If sftp.Exists(FileTo) = False Then
+            sftp.Dispose()
             Return 4
         Else
             If sftp.IsConnected = True Then
@@ -221,7 +229,7 @@ Public Class F_WelvalorUpdate
 
     ''' <summary>
     ''' Return codes are 1 when connecting fails within 10 s, 2 when UploadFile keeps returning
-    ''' False, 3 when it keeps throwing, 4 when the reconnect fails, and 0 when the file is seen
+    ''' False or the file stays absent after it, 3 when it keeps throwing, 4 when the reconnect fails, and 0 when the file is seen
     ''' after a reconnect.
     ''' </summary>
     Public Function FtpFileUpload() As Integer
@@ -239,7 +247,7 @@ Public Class F_WelvalorUpdate
 
         Dim count As Integer = 0
         ' One counter is shared by all failure kinds. Each failure adds one, and after three
-        ' the next upload failure returns.
+        ' the next failure returns.
         While True
             Try
                 'Alte Datei loeschen
@@ -256,6 +264,7 @@ Public Class F_WelvalorUpdate
                         count = count + 1
                         Continue While
                     Else
+                        ftpc.Dispose()
                         Return 2
                     End If
                 End If
@@ -264,25 +273,37 @@ Public Class F_WelvalorUpdate
                     count = count + 1
                     Continue While
                 Else
+                    ftpc.Dispose()
                     Return 3
                 End If
             End Try
 
 
             If ftpc.FileExists("/home/pi/welvalor/welvalor.gambas") = False Then
-                count = count + 1
+                If count < 3 Then
+                    count = count + 1
+                Else
+                    ftpc.Dispose()
+                    Return 2
+                End If
             Else
                 ' Existence is checked again on a new connection before success is reported.
                 ftpc.Disconnect()
                 Try
                     ftpc.Connect()
                 Catch ex As Exception
+                    ftpc.Dispose()
                     Return 4
                 End Try
                 If ftpc.FileExists("/home/pi/welvalor/welvalor.gambas") = True Then
                     Exit While
                 Else
-                    count = count + 1
+                    If count < 3 Then
+                        count = count + 1
+                    Else
+                        ftpc.Dispose()
+                        Return 2
+                    End If
                 End If
             End If
         End While
@@ -321,6 +342,7 @@ outerloop:
             result = session.RunCommand("pkill gbr3")
             Threading.Thread.Sleep(2000)
         Catch ex As Exception
+            session.Disconnect()
             Return False
         End Try
         'Welvalor.gambas neustarten
@@ -349,11 +371,13 @@ outerloop:
                     count += 1
                     GoTo outerloop
                 Else
+                    session.Disconnect()
                     Return False
                 End If
             End If
             session.Disconnect()
         Catch ex As Exception
+            session.Disconnect()
             Return False
         End Try
         Return True
