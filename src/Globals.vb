@@ -409,6 +409,7 @@ TryAgain:
                 Dim newPassword As New crypt("<CRYPT_KEY>")
                 ' The password is stored encrypted, so later starts use it.
                 SaveSetting("Emviewer", "Einstellungen", "PiPassword", newPassword.EncryptData(PiPassword))
+                sshClient.Dispose()
                 GoTo TryAgain
             End If
             If ex.Message = "Client not connected." Then
@@ -520,7 +521,7 @@ TryAgain:
 
         If reader_kwh.HasRows() Then
             While reader_kwh.Read()
-                kwh_seitJahresbeginn = reader_kwh.GetDouble("kwh")
+                If Not reader_kwh.IsDBNull(reader_kwh.GetOrdinal("kwh")) Then kwh_seitJahresbeginn = reader_kwh.GetDouble("kwh")
                 ' MeterNumber 1 to 4 maps to factor index 0 to 3. For example, daily differences
                 ' of 5 and 7 with factor 40 give 480.
                 kwh_seitJahresbeginn = kwh_seitJahresbeginn * Messwandlerfaktor(MeterNumber - 1)
@@ -711,7 +712,7 @@ TryAgain:
         selectedIndex = GetSetting("Emviewer", "Einstellungen", "MeterSelection", "0")
         ' A saved index beyond the listed meters falls back to the first.
         If selectedIndex > F_Main.C_MeterSelection.Items.Count - 1 Then selectedIndex = 0
-        F_Main.C_MeterSelection.SelectedItem = F_Main.C_MeterSelection.Items.Item(selectedIndex)
+        If F_Main.C_MeterSelection.Items.Count > 0 Then F_Main.C_MeterSelection.SelectedItem = F_Main.C_MeterSelection.Items.Item(selectedIndex)
 
 
         Return True
@@ -801,9 +802,9 @@ TryAgain:
         Temperatur = result & "'C"
 
         'setze per Befehl die Datei ausführbar
-        cmd = sshClient.RunCommand("sudo chmod 777 " + "/home/pi/welvalor/welvalor.gambas")
+        cmd = sshClient.RunCommand("sudo chmod a+x,go-w " + "/home/pi/welvalor/welvalor.gambas")
         result = cmd.Result
-        cmd = sshClient.RunCommand("sudo chmod 777 " + "/home/pi/welvalor/filecheck")
+        cmd = sshClient.RunCommand("sudo chmod a+x,go-w " + "/home/pi/welvalor/filecheck")
         result = cmd.Result
 
         'ssh trennen
