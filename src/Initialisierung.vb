@@ -62,6 +62,7 @@ Module Initialisierung
 
             Return True
         Catch ex As Exception
+            CloseAllConnections()
             Return False
         End Try
 
@@ -130,4 +131,10 @@ Module Initialisierung
         End Try
 
     End Function
+
+    Private Sub CloseAllConnections()
+        For Each c As MySql.Data.MySqlClient.MySqlConnection In New MySql.Data.MySqlClient.MySqlConnection() {cn, cn2, cn3, cn4, cn5, cn6, cn7, repair_cn, status_cn, live_cn, check_cn, tag_cn, jahr_cn, kwh_cn, db1_cn, db2_cn}
+            If c IsNot Nothing Then c.Close()
+        Next
+    End Sub
 End Module
