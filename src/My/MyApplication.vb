@@ -77,6 +77,7 @@ Partial Friend Class MyApplication
                 Dim newStream As System.IO.Stream = _webRequest.GetRequestStream()
                 newStream.Write(byte1, 0, byte1.Length)
                 newStream.Close()
+                _webRequest.GetResponse().Close()
             Catch excpt As Exception
                 'Timeout erreicht oder Fehler beim Senden.
             End Try
