@@ -2,7 +2,7 @@ Module OBIS
     Public Function ParseOBIS(ByVal OBIS_String As String) As Meter_Result_OBIS
         Dim Out As Meter_Result_OBIS
         ' Register 1.25 is renamed so that the 1.7.0 search below can store it as Val_1_7_0.
-        If InStr(OBIS_String, "\r\n1.25(") <> 0 Then OBIS_String = Replace(OBIS_String, "\r\n1.25(", "\r\n1.7.0(") ''Falls Baustromwandler benutzt!
+        If InStr(OBIS_String, vbCrLf & "1.25(") <> 0 Then OBIS_String = Replace(OBIS_String, vbCrLf & "1.25(", vbCrLf & "1.7.0(") ''Falls Baustromwandler benutzt!
 
         ' Zero also serves as the "not yet set" mark for the assignments below.
         Out.Val_1_7_0 = 0
@@ -69,6 +69,7 @@ Module OBIS
             Dim Found_Value_String As String : Dim Found_Value_Double As Double
             Dim Obis_Found As Boolean : Dim Multi_Value As Double
             Dim Phasecheck As Boolean : Dim Vorzeichencheck As Boolean
+            Dim Code_Pos As Integer
             ' Loop order sets priority: where several keys feed one target, the earlier key is
             ' tried first.
             For i As Integer = 1 To 54
@@ -151,16 +152,17 @@ Module OBIS
                 If i = 53 Then Obis_Code = "PAF5EC3"
                 If i = 54 Then Obis_Code = "ESY5Q3DA"
 
-                ' InStr finds the key anywhere in the text, also inside a longer code, and only
-                ' its first occurrence is read.
-                If InStr(OBIS_String, Obis_Code) <> 0 Then
+                ' FindObis does not find a key inside a longer code, and only the first remaining
+                ' occurrence is read.
+                Code_Pos = FindObis(OBIS_String, Obis_Code)
+                If Code_Pos <> 0 Then
                     Obis_Found = True
 
                     ' Keys ending in "(" already include the bracket; for the others one more
                     ' character is skipped. For example, "1.8.0" found at position 10 gives start
                     ' 16, right after "1.8.0(".
-                    If Right(Obis_Code, 1) = "(" Then Start_Value = InStr(OBIS_String, Obis_Code) + Len(Obis_Code) _
-                    Else Start_Value = InStr(OBIS_String, Obis_Code) + (Len(Obis_Code) + 1)   'damit Pos nach ( ist!
+                    If Right(Obis_Code, 1) = "(" Then Start_Value = Code_Pos + Len(Obis_Code) _
+                    Else Start_Value = Code_Pos + (Len(Obis_Code) + 1)   'damit Pos nach ( ist!
 
                     ' If no ')' follows, InStr returns 0 and the length given to Mid is negative,
                     ' so Mid throws. The Catch then ends the whole loop with ERR_PARSE_ERROR and
@@ -301,6 +303,18 @@ OBIS_End:
         ' The result is returned also after a parse error, holding what was read before the
         ' exception and the totals derived from it.
         Return Out
+    End Function
+
+    ''' <summary>
+    ''' Like InStr, but a key that begins with a digit is not found directly after another digit,
+    ''' so "2.7.0" is not found inside "32.7.0". Keys such as ":21.7.255*255" match as they are.
+    ''' </summary>
+    Private Function FindObis(ByVal Text As String, ByVal Code As String) As Integer
+        Dim Pos As Integer = InStr(Text, Code)
+        Do While Pos > 1 AndAlso Char.IsDigit(Code(0)) AndAlso Char.IsDigit(Text(Pos - 2))
+            Pos = InStr(Pos + 1, Text, Code)
+        Loop
+        Return Pos
     End Function
 
     ''' <summary>
