@@ -213,9 +213,9 @@ Partial Module Updates
         ' get uploaded.
         MkDir(Application.StartupPath & "\Update")
 
-        Dim zip1 = Ionic.Zip.ZipFile.Read(Application.StartupPath & "\EL221.upd")
-        zip1.ExtractAll(Application.StartupPath & "\Update", Ionic.Zip.ExtractExistingFileAction.OverwriteSilently)
-        zip1.Dispose()
+        Using zip1 = Ionic.Zip.ZipFile.Read(Application.StartupPath & "\EL221.upd")
+            zip1.ExtractAll(Application.StartupPath & "\Update", Ionic.Zip.ExtractExistingFileAction.OverwriteSilently)
+        End Using
 
         'Uploading der Welvalor updates mit ssh (sftp)
         Application.DoEvents()
