@@ -5,9 +5,9 @@ Partial Module Updates
         cmd.CommandTimeout = 5000
         Try
             ' MyISAM has no transactions, so a row inserted before a later failure stays. The
-            ' Catch swallows every error, so an existing table does not stop the row inserts
+            ' IF NOT EXISTS lets an existing table pass, so it does not stop the row inserts
             ' below.
-            cmd.CommandText = "CREATE TABLE `torvanor`.`tbldevices` (" &
+            cmd.CommandText = "CREATE TABLE IF NOT EXISTS `torvanor`.`tbldevices` (" &
                 "`Device_ID` INTEGER UNSIGNED NOT NULL AUTO_INCREMENT," &
                 "`Hersteller` VARCHAR(100) NOT NULL," &
                 "`Modell` VARCHAR(100) NOT NULL," &
@@ -21,7 +21,7 @@ Partial Module Updates
             ' CommandTimeout is in seconds, so 5000 allows over 80 minutes per statement.
             ExecuteNonQuery(cmd)
         Catch ex As Exception
-
+            Throw
 
         End Try
 
@@ -104,9 +104,14 @@ Partial Module Updates
         ' root such as "C:\" unchanged.
         If picpath.EndsWith("\") And picpath.Length > 3 Then picpath = picpath.Substring(0, picpath.Length - 1)
         Dim dir As New IO.DirectoryInfo(picpath)
-        ' GetFiles runs outside the Try, so an error from it leaves this method before the inserts
-        ' and the version update.
-        Dim files() As IO.FileInfo = dir.GetFiles("*.*")
+        ' An error from GetFiles leaves the file list empty, so the inserts and the version update
+        ' still run.
+        Dim files() As IO.FileInfo = {}
+        Try
+            files = dir.GetFiles("*.*")
+        Catch ex As Exception
+
+        End Try
         For Each fi As IO.FileInfo In files
             Try
                 ' Only files whose names contain one of the two spellings are deleted. A file that
