@@ -46,9 +46,9 @@ Partial Module Updates
         ' Result holds only the command's standard output. pkill prints nothing when it succeeds,
         ' and also prints nothing when no process matched. Both cases pass the check below.
         SCmdresult = scmd.Result
-        ' Any text on standard output counts as failure. The program ends before the package is
-        ' unpacked.
-        If SCmdresult <> "" Then
+        ' Any text on standard output or error output counts as failure. The program ends before
+        ' the package is unpacked.
+        If SCmdresult <> "" Or scmd.Error <> "" Then
             MsgBox("Error: Welvalor Update fehlgeschlagen! Welvalor konnte nicht beendet werden!", MsgBoxStyle.Critical)
             End
         End If
@@ -234,8 +234,8 @@ Partial Module Updates
         ' /home/pi/welvalor/www one to one. When adding a file, raise the loop bound, add a branch
         ' and change the "155" in the label.
         For g As Integer = 1 To 155
-            ' Each file is tried on its own, and a failed upload is swallowed without a message.
-            ' The loop always runs to 155, and no count of failed files is kept or shown.
+            ' Each file is tried on its own. A failed upload shows a message and ends the program,
+            ' so the update is not handed over with an incomplete web interface.
             Try
                 If g = 1 Then
                     ' Overwrite replaces an existing remote file. False means the remote folder is
@@ -291,7 +291,7 @@ Partial Module Updates
                 End If
                 If g = 16 Then
                     ' .htaccess starts with a dot. It must be present in the extracted package,
-                    ' because a missing local file fails only this step.
+                    ' because a missing local file stops the update at this step.
                     ftpconnection.UploadFile(Application.StartupPath & "\Update\www\pages\config\.htaccess", "/home/pi/welvalor/www/pages/config/.htaccess", FtpRemoteExists.Overwrite, False, FtpVerify.None)
                 End If
                 If g = 17 Then
@@ -717,10 +717,12 @@ Partial Module Updates
                 ' one step.
                 Application.DoEvents()
                 ' The label is set only after a successful upload. Example: if step 21
-                ' (bootstrap.css) fails, the label still reads "20 von 155" until step 22
-                ' succeeds.
+                ' (bootstrap.css) fails, the label still reads "20 von 155" when the error
+                ' message appears.
                 F_WelvalorUpdate.T_Status.Text = "Kopiere Webinterface Files... " & g & " von " & "155"
             Catch sx As Exception
+                MsgBox("205to206 Error: Welvalor Update fehlgeschlagen! Web Interface Files konnten nicht per ftp übertragen werden! Bitte kontaktieren Sie Torvanor Elektronik für weitere Hilfe." & sx.Message & " " & Server, MsgBoxStyle.Critical)
+                End
             End Try
         Next
         ' The FTP session is closed before local cleanup and before the database work. Nothing
@@ -782,8 +784,8 @@ Partial Module Updates
         End Try
 
         ' Hands over to the rest of the device update with the same package path and the target
-        ' version string "206". This call is reached even when single uploads or SQL statements
-        ' above failed, because those errors were swallowed.
+        ' version string "206". This call is reached even when single SQL statements above
+        ' failed, because those errors were swallowed.
         F_WelvalorUpdate.UpdateWelvalor2(Application.StartupPath & "\EL134.upd", "206")
     End Sub
 End Module
