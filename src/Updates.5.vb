@@ -25,6 +25,7 @@ Partial Module Updates
             ' Update folder, so no extraction or upload happens.
             con_ftp.Connect()
         Catch ex As Exception
+            con_ssh.Disconnect()
             Exit Sub
         End Try
 
@@ -33,11 +34,18 @@ Partial Module Updates
             Directory.Delete(Application.StartupPath & "\Update", True)
         End If
         MkDir(Application.StartupPath & "\Update")
-        Dim UZF As ZipFile
-        ' The unpacking sits outside the Try blocks. A missing or unreadable EL134.upd raises
-        ' to the caller after the FTP session is already open.
-        UZF = ZipFile.Read(Application.StartupPath & "\EL134.upd")
-        UZF.ExtractAll(Application.StartupPath & "\Update", ExtractExistingFileAction.OverwriteSilently)
+        Dim UZF As ZipFile = Nothing
+        ' A missing or unreadable EL134.upd still raises to the caller, after the package
+        ' and the open SSH and FTP sessions have been closed.
+        Try
+            UZF = ZipFile.Read(Application.StartupPath & "\EL134.upd")
+            UZF.ExtractAll(Application.StartupPath & "\Update", ExtractExistingFileAction.OverwriteSilently)
+        Catch
+            If UZF IsNot Nothing Then UZF.Dispose()
+            con_ssh.Disconnect()
+            con_ftp.Disconnect()
+            Throw
+        End Try
         ' This releases the package file once extraction is done. The uploads read only the
         ' extracted copies.
         UZF.Dispose()
