@@ -16,6 +16,7 @@ Partial Module Updates
             ftpClient.Connect()
         Catch ex As Exception
             If ShowMessages = True Then MsgBox("Fehler! ftp Verbindung konnte nicht hergestellt werden.", vbCritical)
+            client.Disconnect()
             Exit Sub
         End Try
         Try
@@ -53,6 +54,7 @@ Partial Module Updates
         Catch ex As Exception
             ' This message is shown even when ShowMessages is False.
             MsgBox("Fehler! Die Überprüfung konnte nicht erfolgreich durchgeführt werden!", vbCritical)
+            ShowMessages = False
         End Try
         client.Disconnect()
         ftpClient.Disconnect()
@@ -95,13 +97,19 @@ Partial Module Updates
         Dim cmd As New MySql.Data.MySqlClient.MySqlCommand
         cmd.Connection = cn
         cmd.CommandTimeout = 5000
-        ' All three ALTERs share one Try. If any statement fails, for example because its column
-        ' already exists, the statements after it are skipped. The version is still raised.
+        ' Each ALTER has its own Try, so a statement that fails, for example because its column
+        ' already exists, does not skip the ones after it. The version is still raised.
         Try
             cmd.CommandText = "ALTER TABLE `torvanor`.`tblversion` ADD COLUMN `MAC` VARCHAR(45) NOT NULL AFTER `Waehrung`;"
             ExecuteNonQuery(cmd)
+        Catch ex As Exception
+        End Try
+        Try
             cmd.CommandText = "ALTER TABLE `torvanor`.`tblversion` ADD COLUMN `Activate_System` TINYINT UNSIGNED NOT NULL DEFAULT 0 AFTER `MAC`;"
             ExecuteNonQuery(cmd)
+        Catch ex As Exception
+        End Try
+        Try
             cmd.CommandText = "ALTER TABLE `torvanor`.`tblversion` ADD COLUMN `Testversion` TINYINT UNSIGNED NOT NULL DEFAULT 0 AFTER `Activate_System`;"
             ExecuteNonQuery(cmd)
         Catch ex As Exception
@@ -201,8 +209,8 @@ Partial Module Updates
         Dim cmd As New MySql.Data.MySqlClient.MySqlCommand
         cmd.Connection = cn
         cmd.CommandTimeout = 5000
-        ' Each insert is tried separately. The ALTERs below share one Try, so a failure there
-        ' skips the remaining columns.
+        ' Each insert is tried separately. Each ALTER below has its own Try, so a failure there
+        ' does not skip the remaining columns.
         For i = 1 To 2
             Try
                 If i = 1 Then cmd.CommandText = "INSERT INTO `tbldevices` (`Device_ID`,`Hersteller`,`Modell`,`Protokoll`,`Kommunikation`,`LeistungPrescaler`,`Max_Baudrate`,`CaptureDelay`) VALUES (30,'Logarex','LK13B','OBIS'," & 1 & ",10,9600,2000);"
@@ -214,8 +222,14 @@ Partial Module Updates
         Try
             cmd.CommandText = "ALTER TABLE `torvanor`.`tblversion` ADD COLUMN `LK1_Serial` VARCHAR(100) NOT NULL DEFAULT '' AFTER `Web_pwd_enabled`;"
             ExecuteNonQuery(cmd)
+        Catch ex As Exception
+        End Try
+        Try
             cmd.CommandText = "ALTER TABLE `torvanor`.`tblversion` ADD COLUMN `LK2_Serial` VARCHAR(100) NOT NULL DEFAULT '' AFTER `LK1_Serial`;"
             ExecuteNonQuery(cmd)
+        Catch ex As Exception
+        End Try
+        Try
             ' Produkt2 is placed after Produkt and not at the end of the column list.
             cmd.CommandText = "ALTER TABLE `torvanor`.`tblversion` ADD COLUMN `Produkt2` VARCHAR(45) NOT NULL DEFAULT '' AFTER `Produkt`;"
             ExecuteNonQuery(cmd)
@@ -401,10 +415,11 @@ Partial Module Updates
                 End If
             Loop
         Catch ex As Exception
+            success = True
         End Try
         ftpClient.Disconnect()
         If Directory.Exists(Application.StartupPath & "\Update") Then Directory.Delete(Application.StartupPath & "\Update", True)
-        ' If the last pass still found a missing file, End stops the whole application. The
+        ' If the last pass still found a missing file or a transfer failed, End stops the whole application. The
         ' version is then not raised, so the next start meets this step again.
         If success = True Then
             MsgBox("Update222to223 Error: Fehler beim Webinterface Update! Nicht alle Dateien konnten per ftp übertragen werden!", vbCritical)
