@@ -171,6 +171,8 @@ Partial Module Updates
         Catch ex As Exception
             ' Leaves with the database already changed. The web pages, the firmware and the
             ' version are left untouched.
+            myssh.Disconnect()
+            MsgBox("Update224to230 Error: Fehler beim Webinterface Update! Keine ftp Verbindung möglich!", MsgBoxStyle.Critical)
             Exit Sub
         End Try
         ' Clears the folder first so files left from an earlier extraction are not uploaded.
@@ -208,10 +210,10 @@ Partial Module Updates
                     Application.DoEvents()
                 End If
             Catch ex As Exception
-
+                retry = True
             End Try
-            ' Reached after a full pass or after an exception inside the Try. An exception leaves
-            ' retry as it was set at the top of the pass.
+            ' Reached after a full pass or after an exception inside the Try. An exception sets
+            ' retry to True.
             Exit Do
         Loop
 
