@@ -48,6 +48,7 @@ Partial Module Updates
         ' open. A MySQL connection cannot run another command while a data reader is open on it.
         Dim cmd2 As New MySql.Data.MySqlClient.MySqlCommand
         cmd.Connection = cn
+        cmd.CommandTimeout = 5000
         cmd2.Connection = cn2
         ' The pattern takes every table whose name starts with tblemlog. Each one gets T5 to T8
         ' renamed to Val_270 to Val_273.
