@@ -80,10 +80,11 @@ Partial Module Updates
                 End If
 
             Catch ex As Exception
-
+                _Error = True
+                If k < 4 Then Continue For
             End Try
-            ' Reached only when the Try body throws; no retry follows, and _Error keeps its value
-            ' from that moment.
+            ' Reached only when the last attempt throws; no retry follows, and _Error is then
+            ' True.
             Exit For
 
         Next
@@ -98,7 +99,7 @@ Partial Module Updates
 
         'Check if any error
         If _Error = True Then
-            ' Reached only when the last of the five attempts still found a file wrong. End quits
+            ' Reached only when the last of the five attempts still found a file wrong or threw. End quits
             ' before UpdateWelvalor2, so the package is not handed on.
             MsgBox("Update282to283 Error: Fehler beim Emailbericht Update! Nicht alle Dateien konnten per ftp übertragen werden!", MsgBoxStyle.Critical)
             End
@@ -236,10 +237,11 @@ Partial Module Updates
                 End If
 
             Catch ex As Exception
-
+                _Error = True
+                If k < 4 Then Continue For
             End Try
-            ' Reached only when the Try body throws; no retry follows, and _Error keeps its value
-            ' from that moment.
+            ' Reached only when the last attempt throws; no retry follows, and _Error is then
+            ' True.
             Exit For
 
         Next
@@ -254,7 +256,7 @@ Partial Module Updates
 
         'Check if any error
         If _Error = True Then
-            ' Reached only when the last of the five attempts still found a file wrong. End quits
+            ' Reached only when the last of the five attempts still found a file wrong or threw. End quits
             ' before UpdateWelvalor2 is called.
             MsgBox("Update284to285 Error: Fehler beim Webinterface Update! Nicht alle Dateien konnten per ftp übertragen werden!", MsgBoxStyle.Critical)
             End
@@ -364,10 +366,11 @@ Partial Module Updates
                 End If
 
             Catch ex As Exception
-
+                _Error = True
+                If k < 4 Then Continue For
             End Try
-            ' Reached only when the Try body throws. The exception is dropped and no further
-            ' attempt follows, so _Error keeps the value it had at that moment.
+            ' Reached only when the last attempt throws. The exception is dropped and no further
+            ' attempt follows, so _Error is then True.
             Exit For
 
         Next
