@@ -54,7 +54,8 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub YearViewShowsKwhAndAmountOfAMonth()
-        Sql("INSERT INTO tblstatistik_1 (Jahr, Monat, Val_180_min, Val_180_max) VALUES (@p0, '03', 1000, 1050)", Year)
+        ' February has no daily rows: nothing consumed up to its end, so its rate starts at 0 kWh.
+        Sql("INSERT INTO tblstatistik_1 (Jahr, Monat, Val_180_min, Val_180_max) VALUES (@p0, '02', 990, 1000), (@p0, '03', 1000, 1050)", Year)
         Sql("INSERT INTO tblstatistik_" & Year & "_1 (Datum, Val_180_min, Val_180_max) VALUES (@p0, 1000, 1050)", Year & "0315")
         Sql("INSERT INTO tblkostensatz (Jahr, Messwert, Preis_kwh, Datum_von, Datum_bis, Ab_kwh, Device) VALUES (@p0, '1.8.0', 0.2, @p1, @p2, 0, 1)", Year, Year & "0101", Year & "1231")
         Dim kwh As String = Nothing, bezug As String = Nothing
@@ -63,8 +64,8 @@ Public Class MainWindowTests
                                      bezug = Points(main.C_Chart_JA.Series(ChartJA.CHART_JA_BETRAG_BEZUG))
                                  End Sub)
 
-        Assert.Equal("3=50", kwh)
-        Assert.Equal("3=10", bezug)
+        Assert.Equal("2=10 3=50", kwh)
+        Assert.Equal("2=2 3=10", bezug)
     End Sub
 
     <Fact>

@@ -37,4 +37,13 @@ Public Class RawDataTests
         Assert.Equal("Keine Daten", shown(6))
     End Sub
 
+    <Fact>
+    Public Sub ObisKeysAreNotFoundInsideLongerCodesAndRegister125IsThePower()
+        Dim result = OBIS.ParseOBIS("/ESY5Q3DA1004 V3.02" & vbCrLf & vbCrLf & "1-0:1.8.0*255(00012345.6789*kWh)" & vbCrLf & "1-0:21.7.255*255(000123.45*W)" & vbCrLf & "1-0:22.7.0*255(000.050*kW)" & vbCrLf & "1-0:42.7.0*255(000.030*kW)" & vbCrLf & "1-0:32.7.0*255(230.1*V)" & vbCrLf & "1.25(0.532*kW)" & vbCrLf & "!" & vbCrLf)
+
+        Assert.Equal(123.45, result.Val_1_7_1, 6)
+        Assert.Equal(532.0, result.Val_1_7_0, 6)
+        Assert.Equal(80.0, result.Val_2_7_0, 6)
+    End Sub
+
 End Class
