@@ -229,8 +229,8 @@ Public Class F_WelvalorUpdate
 
     ''' <summary>
     ''' Return codes are 1 when connecting fails within 10 s, 2 when UploadFile keeps returning
-    ''' False or the file stays absent after it, 3 when it keeps throwing, 4 when the reconnect fails, and 0 when the file is seen
-    ''' after a reconnect.
+    ''' False or the file stays absent after it, 3 when it keeps throwing, 4 when the reconnect
+    ''' fails, and 0 when the file is seen after a reconnect.
     ''' </summary>
     Public Function FtpFileUpload() As Integer
         Dim ftpc As New FluentFTP.FtpClient
