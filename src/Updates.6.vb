@@ -419,8 +419,8 @@ Partial Module Updates
         End Try
         ftpClient.Disconnect()
         If Directory.Exists(Application.StartupPath & "\Update") Then Directory.Delete(Application.StartupPath & "\Update", True)
-        ' If the last pass still found a missing file or a transfer failed, End stops the whole application. The
-        ' version is then not raised, so the next start meets this step again.
+        ' If the last pass still found a missing file or a transfer failed, End stops the whole
+        ' application. The version is then not raised, so the next start meets this step again.
         If success = True Then
             MsgBox("Update222to223 Error: Fehler beim Webinterface Update! Nicht alle Dateien konnten per ftp übertragen werden!", vbCritical)
             End
