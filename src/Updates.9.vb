@@ -99,8 +99,8 @@ Partial Module Updates
 
         'Check if any error
         If _Error = True Then
-            ' Reached only when the last of the five attempts still found a file wrong or threw. End quits
-            ' before UpdateWelvalor2, so the package is not handed on.
+            ' Reached only when the last of the five attempts still found a file wrong or threw. End
+            ' quits before UpdateWelvalor2, so the package is not handed on.
             MsgBox("Update282to283 Error: Fehler beim Emailbericht Update! Nicht alle Dateien konnten per ftp übertragen werden!", MsgBoxStyle.Critical)
             End
         End If
@@ -256,8 +256,8 @@ Partial Module Updates
 
         'Check if any error
         If _Error = True Then
-            ' Reached only when the last of the five attempts still found a file wrong or threw. End quits
-            ' before UpdateWelvalor2 is called.
+            ' Reached only when the last of the five attempts still found a file wrong or threw. End
+            ' quits before UpdateWelvalor2 is called.
             MsgBox("Update284to285 Error: Fehler beim Webinterface Update! Nicht alle Dateien konnten per ftp übertragen werden!", MsgBoxStyle.Critical)
             End
         End If
