@@ -8,7 +8,7 @@ Partial Module Updates
     Public Sub CheckWebinterface2(ByVal ShowMessages As Boolean)
         Dim ftpClient As FtpClient = New FtpClient()
         Dim client As Renci.SshNet.SshClient = sshConnect()
-        Dim success As Boolean = False
+        Dim fileMissing As Boolean = False
         ftpClient.Host = Server
         ftpClient.Credentials = New System.Net.NetworkCredential("pi", PiPassword)
         ftpClient.ConnectTimeout = 10000
@@ -20,17 +20,17 @@ Partial Module Updates
             Exit Sub
         End Try
         Try
-            ' Here success is True when at least one of the seven files is missing. It then drives
+            ' fileMissing is True when at least one of the seven files is missing. It then drives
             ' both the repair below and the "error found and fixed" message.
-            If Not ftpClient.FileExists("/home/pi/welvalor/welvalor_content.html") Then success = True
-            If Not ftpClient.FileExists("/home/pi/welvalor/welvalor_foot.html") Then success = True
-            If Not ftpClient.FileExists("/home/pi/welvalor/welvalor_head.html") Then success = True
-            If Not ftpClient.FileExists("/home/pi/welvalor/www/pages/index.html") Then success = True
-            If Not ftpClient.FileExists("/home/pi/welvalor/www/pages/jahr.html") Then success = True
-            If Not ftpClient.FileExists("/home/pi/welvalor/www/pages/tag.html") Then success = True
-            If Not ftpClient.FileExists("/home/pi/welvalor/www/pages/getinformation.php") Then success = True
+            If Not ftpClient.FileExists("/home/pi/welvalor/welvalor_content.html") Then fileMissing = True
+            If Not ftpClient.FileExists("/home/pi/welvalor/welvalor_foot.html") Then fileMissing = True
+            If Not ftpClient.FileExists("/home/pi/welvalor/welvalor_head.html") Then fileMissing = True
+            If Not ftpClient.FileExists("/home/pi/welvalor/www/pages/index.html") Then fileMissing = True
+            If Not ftpClient.FileExists("/home/pi/welvalor/www/pages/jahr.html") Then fileMissing = True
+            If Not ftpClient.FileExists("/home/pi/welvalor/www/pages/tag.html") Then fileMissing = True
+            If Not ftpClient.FileExists("/home/pi/welvalor/www/pages/getinformation.php") Then fileMissing = True
 
-            If success = True Then
+            If fileMissing = True Then
                 ' The Update folder is emptied before extracting, so files left by an earlier run
                 ' cannot be uploaded. It is removed again after the FTP session.
                 If Directory.Exists(Application.StartupPath & "\Update") Then Directory.Delete(Application.StartupPath & "\Update", True)
@@ -60,7 +60,7 @@ Partial Module Updates
         ftpClient.Disconnect()
         If Directory.Exists(Application.StartupPath & "\Update") Then Directory.Delete(Application.StartupPath & "\Update", True)
         If ShowMessages = True Then
-            If success = True Then
+            If fileMissing = True Then
                 MsgBox("Ein Fehler wurde ermittelt und behoben.", vbInformation)
             Else
                 MsgBox("Es konnte kein Fehler gefunden werden. Webinterface Dateien sind vorhanden.", vbInformation)
@@ -367,7 +367,7 @@ Partial Module Updates
         cmd = client.RunCommand("sudo service avahi-daemon restart")
         client.Disconnect()
 
-        Dim success As Boolean
+        Dim fileMissing As Boolean
         Dim ftpClient As FtpClient = New FtpClient()
         ftpClient.Host = Server
         ftpClient.Credentials = New System.Net.NetworkCredential("pi", PiPassword)
@@ -389,11 +389,11 @@ Partial Module Updates
         Dim i As Integer = 0
         Try
             ' Each pass deletes the four files, uploads them again and then checks them. Here
-            ' success is True when a file is still missing after the upload. The loop makes at
+            ' fileMissing is True when a file is still missing after the upload. The loop makes at
             ' most five passes: it retries while i is 0 to 3 and stops on the pass where i reaches
             ' 4.
             Do
-                success = False
+                fileMissing = False
                 If ftpClient.FileExists("/home/pi/welvalor/www/pages/images/welvalor2.png") Then ftpClient.DeleteFile("/home/pi/welvalor/www/pages/images/welvalor2.png")
                 If ftpClient.FileExists("/home/pi/welvalor/www/pages/index.html") Then ftpClient.DeleteFile("/home/pi/welvalor/www/pages/index.html")
                 If ftpClient.FileExists("/home/pi/welvalor/www/pages/tag.html") Then ftpClient.DeleteFile("/home/pi/welvalor/www/pages/tag.html")
@@ -403,11 +403,11 @@ Partial Module Updates
                 ftpClient.UploadFile(Application.StartupPath & "\Update\tag.html", "/home/pi/welvalor/www/pages/tag.html")
                 ftpClient.UploadFile(Application.StartupPath & "\Update\jahr.html", "/home/pi/welvalor/www/pages/jahr.html")
 
-                If Not ftpClient.FileExists("/home/pi/welvalor/www/pages/images/welvalor2.png") Then success = True
-                If Not ftpClient.FileExists("/home/pi/welvalor/www/pages/index.html") Then success = True
-                If Not ftpClient.FileExists("/home/pi/welvalor/www/pages/tag.html") Then success = True
-                If Not ftpClient.FileExists("/home/pi/welvalor/www/pages/jahr.html") Then success = True
-                If success = True And i < 4 Then
+                If Not ftpClient.FileExists("/home/pi/welvalor/www/pages/images/welvalor2.png") Then fileMissing = True
+                If Not ftpClient.FileExists("/home/pi/welvalor/www/pages/index.html") Then fileMissing = True
+                If Not ftpClient.FileExists("/home/pi/welvalor/www/pages/tag.html") Then fileMissing = True
+                If Not ftpClient.FileExists("/home/pi/welvalor/www/pages/jahr.html") Then fileMissing = True
+                If fileMissing = True And i < 4 Then
                     i += 1
                 Else
                     System.Windows.Forms.Application.DoEvents()
@@ -415,13 +415,13 @@ Partial Module Updates
                 End If
             Loop
         Catch ex As Exception
-            success = True
+            fileMissing = True
         End Try
         ftpClient.Disconnect()
         If Directory.Exists(Application.StartupPath & "\Update") Then Directory.Delete(Application.StartupPath & "\Update", True)
         ' If the last pass still found a missing file or a transfer failed, End stops the whole
         ' application. The version is then not raised, so the next start meets this step again.
-        If success = True Then
+        If fileMissing = True Then
             MsgBox("Update222to223 Error: Fehler beim Webinterface Update! Nicht alle Dateien konnten per ftp übertragen werden!", vbCritical)
             End
         End If
