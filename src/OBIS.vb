@@ -272,7 +272,7 @@ OBIS_End:
         ' all, e.g. 230 V × 2.5 A = 575 W. The result then feeds the 1.7.0 total below.
         If Not Out.Available_1_7_0 And Not Out.Available_1_7_1 And Not Out.Available_1_7_2 And Not Out.Available_1_7_3 _
        And Not Out.Available_2_7_0 And Not Out.Available_2_7_1 And Not Out.Available_2_7_2 And Not Out.Available_2_7_3 Then
-            'StromMessung im Programm Issue: #2
+            'StromMessung im Programm
             If Out.Available_Cur_1_7_1 And Out.Available_Vol_1_7_1 Then Out.Available_1_7_1 = True : Out.Val_1_7_1 = (Out.Vol_1_7_1 * Out.Cur_1_7_1)
             If Out.Available_Cur_1_7_2 And Out.Available_Vol_1_7_2 Then Out.Available_1_7_2 = True : Out.Val_1_7_2 = (Out.Vol_1_7_2 * Out.Cur_1_7_2)
             If Out.Available_Cur_1_7_3 And Out.Available_Vol_1_7_3 Then Out.Available_1_7_3 = True : Out.Val_1_7_3 = (Out.Vol_1_7_3 * Out.Cur_1_7_3)
