@@ -1,4 +1,0 @@
-Partial Class F_Datensatzanalyse
-    Inherits System.Windows.Forms.Form
-
-End Class
