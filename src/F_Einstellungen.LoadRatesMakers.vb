@@ -523,8 +523,8 @@ Partial Public Class F_Einstellungen
     End Sub
 
     Private Sub C_Entfernen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles C_Entfernen.Click
-        ' With an empty grid or no selected row there is nothing to delete.
-        If G_Kostensatz.Rows.Count = 0 OrElse G_Kostensatz.SelectedRows.Count = 0 Then Exit Sub
+        ' Without a selected row, as in an empty grid, there is nothing to delete.
+        If G_Kostensatz.SelectedRows.Count = 0 Then Exit Sub
 
         Dim Antwort As String
         Antwort = MsgBox("Möchten Sie den Kostensatz wirklich löschen?", vbQuestion + vbYesNo)
