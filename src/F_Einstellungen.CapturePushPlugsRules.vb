@@ -82,7 +82,6 @@ Partial Public Class F_Einstellungen
             T_MeterSerial4.Visible = True
         Else
             T_MeterSerial4.Visible = False
-            ' Unlike the handlers for meters 1 to 3, this check also includes T_MeterSerial4.
             If T_MeterSerial1.Visible = False And T_MeterSerial2.Visible = False And T_MeterSerial3.Visible = False And T_MeterSerial4.Visible = False Then
                 L_MeterNumber.Visible = False
             End If
