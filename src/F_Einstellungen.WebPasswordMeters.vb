@@ -177,7 +177,7 @@ Partial Public Class F_Einstellungen
         End If
 
         ' Both buttons stay off while the dialog and transfer run, and are switched back on at
-        ' every exit: cancel, download error and success.
+        ' every exit: cancel, connection error, download error and success.
         Me.C_GetBackups.Enabled = False
         Me.C_BackupDownload.Enabled = False
 
@@ -211,7 +211,9 @@ Partial Public Class F_Einstellungen
             ftp.Connect()
         Catch ex As Exception
             MsgBox("Backup Download: ftp Verbindung fehlgeschlagen!" & ex.Message & " " & Server, MsgBoxStyle.Critical)
-            End
+            Me.C_GetBackups.Enabled = True
+            Me.C_BackupDownload.Enabled = True
+            Exit Sub
         End Try
         Try
             ' The remote file is the backup chosen in the list, under /home/pi/usb/.

@@ -26,13 +26,16 @@ Public Module Child
         Return 3
     End Function
 
-    ''' <summary>Runs job in a child process; gives the message box texts, fails unless the program ended.</summary>
-    Public Function Run(job As String) As String
+    ''' <summary>
+    ''' Runs job in a child process; gives the message box texts, fails unless the program ended
+    ''' (with ends False: unless the job returned).
+    ''' </summary>
+    Public Function Run(job As String, Optional ends As Boolean = True) As String
         Dim info As New ProcessStartInfo("mono", """" & New Uri(GetType(Child).Assembly.CodeBase).LocalPath & """ " & job) With {.UseShellExecute = False, .RedirectStandardOutput = True}
         Using p As Process = Process.Start(info)
             Dim output As String = p.StandardOutput.ReadToEnd()
             Assert.True(p.WaitForExit(180000), job & ": " & output)
-            Assert.True(p.ExitCode = 0, job & " did not end the program: " & output)
+            Assert.True(p.ExitCode = If(ends, 0, 3), job & If(ends, " did not end the program: ", " did not return: ") & output)
             Return output
         End Using
     End Function

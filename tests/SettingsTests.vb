@@ -169,6 +169,10 @@ Public Class SettingsTests
         Dim listed As String = Nothing, status As String = Nothing
         Dim ui As New Ui()
         Try
+            Dim refused As String = Child.Run("SettingsTests.DownloadWithTheFtpLoginRefused", ends:=False)
+            Assert.Contains("Backup Download: ftp Verbindung fehlgeschlagen!", refused)
+            Assert.Contains("buttons: True True", refused)
+
             WithSettings(ui, Function(f) f.TabAutoBackup,
                          Sub(form)
                              listed = String.Join(" ", form.L_BackupFiles.Items.Cast(Of String)())
@@ -186,6 +190,21 @@ Public Class SettingsTests
             IO.File.Delete(Device.Jail & "/home/pi/usb/" & name)
             IO.File.Delete(target)
         End Try
+    End Sub
+
+    ''' <summary>The device refuses the FTP login: the download says so and the tab stays usable.</summary>
+    Public Shared Sub DownloadWithTheFtpLoginRefused()
+        Dim ui As New Ui()
+        WithSettings(ui, Function(f) f.TabAutoBackup,
+                     Sub(form)
+                         form.L_BackupFiles.SelectedIndex = 0
+                         ui.SaveAs(form.C_SaveDatei, IO.Path.Combine(IO.Path.GetTempPath(), "Sicherung.ELB.gz"))
+                         Dim password As String = Globals.PiPassword
+                         Globals.PiPassword = "falsch"
+                         form.C_BackupDownload.PerformClick()
+                         Globals.PiPassword = password
+                         Console.WriteLine("buttons: " & form.C_GetBackups.Enabled & " " & form.C_BackupDownload.Enabled)
+                     End Sub)
     End Sub
 
     <Fact>
