@@ -660,13 +660,14 @@ Partial Module Updates
                 con_ftp.UploadFile(Application.StartupPath & "\Update\www\vendor\raphael\raphael.min.js", "/home/pi/welvalor/www/vendor/raphael/raphael.min.js")
             End If
         Catch ex As Exception
-
+            ' Every directory check and upload shares this Try, so the first exception skips
+            ' every item after it. End quits before Update206to207 raises the version, so the
+            ' next start runs this step again, and as each item is checked before it is sent,
+            ' it picks up whatever is still missing on the device.
+            MsgBox("CheckWebinterface Error: Fehler beim Webinterface Update! Nicht alle Dateien konnten per ftp übertragen werden! " & ex.Message, MsgBoxStyle.Critical)
+            End
         End Try
 
-        ' The copy step ends up here whether it finished or stopped early. Every directory
-        ' check and upload shares one Try, so the first exception skips every item after it.
-        ' Those items are not retried in this run. Because each item is checked before it is
-        ' sent, the next run picks up whatever is still missing on the device.
         con_ssh.Disconnect()
         ' The FTP session is closed only after the copy step, so every check and upload above
         ' uses the one connection opened at the start.
@@ -675,7 +676,7 @@ Partial Module Updates
         'Remove update-Directory
         If Directory.Exists(Application.StartupPath & "\Update") Then
             ' The extracted files are removed after the run, but EL134.upd itself stays so a
-            ' later call can unpack it again. This also runs when the copy step stopped early.
+            ' later call can unpack it again.
             Directory.Delete(Application.StartupPath & "\Update", True)
         End If
 

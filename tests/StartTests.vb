@@ -45,6 +45,33 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub AWebInterfaceUploadThatFailsEndsTheUpdateFrom206BeforeItsVersionIsRaised()
+        Sql("UPDATE tblversion SET Version = '206'")
+        ' The child's start path is this assembly's folder.
+        Dim package As String = IO.Path.Combine(IO.Path.GetDirectoryName(New Uri(GetType(StartTests).Assembly.CodeBase).LocalPath), "EL134.upd")
+        Using zip As New ZipFile()
+            zip.AddEntry("www/favicon.ico", "Symbol")
+            zip.Save(package)
+        End Using
+        OnDevice("chmod 555 /home/pi/welvalor/www")
+        Dim output As String
+        Try
+            output = Child.Run("StartTests.Start")
+        Finally
+            OnDevice("chmod 755 /home/pi/welvalor/www")
+            IO.File.Delete(package)
+        End Try
+
+        Assert.Contains("Fehler beim Webinterface Update! Nicht alle Dateien konnten per ftp übertragen werden!", output)
+        Assert.Equal("206", Sql("SELECT Version FROM tblversion"))
+    End Sub
+
+    Public Shared Sub Start()
+        WithMainWindow(New Ui(), Sub(main)
+                                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ActivationAskedForByTheDeviceIsRefusedWithoutTheLicenceServer()
         Sql("UPDATE tblversion SET Activate_System = 1")
         Dim ui As New Ui()
