@@ -1,4 +1,5 @@
 Imports System.Drawing
+Imports System.Windows.Forms.DataVisualization.Charting
 
 ''' <summary>J9: chart settings are applied, saved per meter and shown again after a restart.</summary>
 Public Class ChartSettingsTests
@@ -9,7 +10,7 @@ Public Class ChartSettingsTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each key In {"Chart_181", "Chart_Series_180_Color", "Chart_Skalierung", "Chart_kwh_max", "Chart_watt_max", "Chart_180", "CSVExport_180"}
+        For Each key In {"Chart_181", "Chart_Series_180_Color", "Chart_Skalierung", "Chart_type", "Chart_kwh_max", "Chart_watt_max", "Chart_180", "CSVExport_180"}
             Try
                 DeleteSetting("Emviewer", "Einstellungen", key)
             Catch ex As ArgumentException
@@ -19,7 +20,7 @@ Public Class ChartSettingsTests
 
     <Fact>
     Public Sub HiddenSeriesColourAndManualScaleSurviveARestart()
-        Dim axisAfterChange As Double, actionsApplied As Color
+        Dim axisAfterChange As Double, actionsApplied As Color, types As String = Nothing
         Dim ui As New Ui()
         WithMainWindow(ui, Sub(main)
                                ui.When(Of F_ChartEinstellungen2)(Sub(settings)
@@ -34,6 +35,8 @@ Public Class ChartSettingsTests
                                                                     settings.N_kwh_max.Value = 500
                                                                     settings.N_watt_max.Value = 2000
                                                                     settings.C_Change.PerformClick()
+                                                                    settings.C_ChartType.SelectedItem = "Line"
+                                                                    types = String.Join(" ", main.C_Chart.Series.Select(Function(s) s.ChartType).Distinct())
                                                                     settings.Close()
                                                                 End Sub)
                                main.C_ChartEinstellungen.PerformClick()
@@ -52,6 +55,8 @@ Public Class ChartSettingsTests
                                  End Sub)
 
         Assert.Equal(500, axisAfterChange)
+        ' The chosen type reaches every series; the two zero lines are lines already.
+        Assert.Equal("Line", types)
         Assert.False(enabled)
         Assert.False(boxChecked)
         Assert.Equal(Color.Red.ToArgb(), colour.ToArgb())
