@@ -1,5 +1,4 @@
 Imports System.Drawing
-Imports System.Windows.Forms.DataVisualization.Charting
 
 ''' <summary>J9: chart settings are applied, saved per meter and shown again after a restart.</summary>
 Public Class ChartSettingsTests
